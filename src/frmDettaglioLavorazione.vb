@@ -162,16 +162,16 @@ Partial Public Class frmDettaglioLavorazione
   ''' <remarks></remarks>
   Private Sub AggiornaPrezzoTotale(ByVal nRowIndex As Integer, ByVal nColIndex As Integer)
     Debug.Assert(nRowIndex >= 0)
+    SetEditingCell(True)
     Dim idx_COsto As Integer
     Dim mystringa As String
 
     Dim idx_Qta = Grid1.Columns("Qta").Index
     Dim idx_PrezzoUnitario = Grid1.Columns("PrezzoUn").Index
-    ' Column lookup by name ignores case, so "Sc1" and "PrezzoTot" find SC1 and Prezzotot.
-    Dim idx_Sconto1 = Grid1.Columns("Sc1").Index
+    Dim idx_Sconto1 = Grid1.Columns("SC1").Index
     Dim idx_Sconto2 = Grid1.Columns("Sc2").Index
     Dim idx_Sconto3 = Grid1.Columns("Sc3").Index
-    Dim idx_PrezzoTotale = Grid1.Columns("PrezzoTot").Index    '9
+    Dim idx_PrezzoTotale = Grid1.Columns("Prezzotot").Index    '9
 
     idx_COsto = Grid1.Columns("CostoTotale").Index   '13
     Dim idx_CostoUnitario As Integer
@@ -187,8 +187,8 @@ Partial Public Class frmDettaglioLavorazione
       Else
         myQta = Math.Round(myQta, MY_MAX_ROUND_QTA)
         ' Writing the rounded value back to columns 4 to 8 or 12 goes through
-        ' Grid1_CellValueChanged. That handler calls this method again while the editing flag is
-        ' off.
+        ' Grid1_CellValueChanged. The editing flag, on until the end of this method, keeps that
+        ' handler from calling it again.
         Grid1(idx_Qta, nRowIndex).Value = myQta
       End If
     End If
@@ -350,16 +350,18 @@ Partial Public Class frmDettaglioLavorazione
     Dim sqlString As String = "Select 0 as Codice, '' as Descrizione "
 
     If isUMFilled = False Then
-      ' The UM list is read only once per form and starts with a blank entry. Each row gets its
-      ' own clone, so rows do not share one cell.
+      ' The UM list is read only once per form and starts with a blank entry. Each row's own cell
+      ' is given the list, so rows do not share one cell.
       AccessCaricaComboGrid(myUM, DreamConn, sqlString + " From UMISURA Union Select TRIM(Codice) as Codice, Codice as  Descrizione from UMISURA", True)
       isUMFilled = True
     End If
 
 
     'Adding a new row the gridview,will copy all the contents of t_dropdown
-    comboCell = myUM.Clone()
-    Grid1(idxDropDown, e.RowIndex) = comboCell
+    comboCell = Grid1(idxDropDown, e.RowIndex)
+    comboCell.DataSource = myUM.DataSource
+    comboCell.DisplayMember = myUM.DisplayMember
+    comboCell.ValueMember = myUM.ValueMember
     ' Formats follow the rounding constants: C4 for unit price and unit cost, C2 for the two
     ' totals.
     Grid1.Columns(5).DefaultCellStyle.Format = "C" + MY_MAX_ROUND_PU.ToString
@@ -937,13 +939,13 @@ Partial Public Class frmDettaglioLavorazione
       Exit Sub
     End If
 
-    If Not Grid1.Rows(Grid1.CurrentRow.Index).IsNewRow Then
+    If Grid1.Rows(Grid1.CurrentRow.Index).IsNewRow Then
       Exit Sub
     End If
     Dim myPos As Integer = Grid1.CurrentRow.Index    '  Leggo Indice riga
-    Dim myDelSql As String = "Delete from Ordinilav_codici where Id =" & CLng(Val(e.Row.Cells(10).Value.ToString))
+    Dim myDelSql As String = "Delete from Ordinilav_codici where Id =" & CLng(Val(e.Row.Cells(11).Value.ToString))
 
-    If MessageBox.Show("Confermi eliminazione del record:   " & e.Row.Cells(10).Value.ToString, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+    If MessageBox.Show("Confermi eliminazione del record:   " & e.Row.Cells(11).Value.ToString, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
       If ACCESSEseguiQuery(DreamConn, myDelSql) = 1 Then
         MessageBox.Show("Record Eliminato ", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
       End If

@@ -68,20 +68,20 @@ INSERT INTO ARTICOLI VALUES ('MANOELE', NULL, 'Manodopera elettrauto', 'H', 45, 
 INSERT INTO ORDINILAV (ANNREG, NUMPRA, ALFANUM, DTAPROT, DATA, CODCONTO, NOMINATIVO, INDIRIZZO, CITTA, TELEFONI, CELLULARE,
     TARGA, PRODOTTO, MODELLO, TELAIONUM, KM, GARANZIA, ESITO, RICHIESTA1, RICHIESTA2, RICHIESTA3, RICHIESTA4, RICHIESTA5, RICHIESTA6,
     DATA_CONS, DATAACQ, CONSEGNATOIL, SPECIALISTA, ANNOTAZIONI, PREVENTIVO, TOT_COSTI, TOT_RICAVI, TOT_MARGINE, PERC_MARGINE)
-VALUES (strftime('%Y', 'now'), 1, 'A', date('now', 'start of month') || ' 00:00:00', date('now', 'start of month') || ' 00:00:00',
+VALUES (strftime('%Y', 'now', 'localtime'), 1, 'A', date('now', 'localtime', 'start of month') || ' 00:00:00', date('now', 'localtime', 'start of month') || ' 00:00:00',
     '010400001', 'Rossi Mario', 'Via Roma 10 20100', 'Milano (MI)', '02 1234567', '333 1234567',
     'AB123CD', 'Fiat', 'Panda', 'ZFA31200000123456', 45000, 0, 0, 'Tagliando', 'Controllo freni', '', '', '', '',
-    date('now', 'start of month', '+7 days') || ' 00:00:00', '2020-05-10 00:00:00', NULL, 'Luca', '', 0, 40.2, 72.5, 32.3, 0.8035);
+    date('now', 'localtime', 'start of month', '+7 days') || ' 00:00:00', '2020-05-10 00:00:00', NULL, 'Luca', '', 0, 40.2, 72.5, 32.3, 0.8035);
 
 INSERT INTO ORDINILAV_CODICI (PRATICAID, ANNREG, NUMPRA, CODART, DESART, QTA, VALOREUN, SC1, SC2, SC3, VNETTO, UNMIS, DESAGG, COSTO, COSTOORIG, DATRIG)
-VALUES (1, strftime('%Y', 'now'), 1, 'FILTRO01', 'Filtro olio', 1, 12.5, 0, 0, 0, 12.5, 'NR', '', 7.2, 7.2, date('now', 'start of month') || ' 00:00:00');
+VALUES (1, strftime('%Y', 'now', 'localtime'), 1, 'FILTRO01', 'Filtro olio', 1, 12.5, 0, 0, 0, 12.5, 'NR', '', 7.2, 7.2, date('now', 'localtime', 'start of month') || ' 00:00:00');
 INSERT INTO ORDINILAV_CODICI (PRATICAID, ANNREG, NUMPRA, CODART, DESART, QTA, VALOREUN, SC1, SC2, SC3, VNETTO, UNMIS, DESAGG, COSTO, COSTOORIG, DATRIG)
-VALUES (1, strftime('%Y', 'now'), 1, 'MANO01', 'Manodopera meccanica', 1.5, 40, 0, 0, 0, 60, 'H', '', 22, 33, date('now', 'start of month') || ' 00:00:00');
+VALUES (1, strftime('%Y', 'now', 'localtime'), 1, 'MANO01', 'Manodopera meccanica', 1.5, 40, 0, 0, 0, 60, 'H', '', 22, 33, date('now', 'localtime', 'start of month') || ' 00:00:00');
 
 INSERT INTO ORDINILAV (ANNREG, NUMPRA, ALFANUM, DTAPROT, DATA, CODCONTO, NOMINATIVO, INDIRIZZO, CITTA, TELEFONI, CELLULARE,
     TARGA, PRODOTTO, MODELLO, TELAIONUM, KM, GARANZIA, ESITO, RICHIESTA1, RICHIESTA2, RICHIESTA3, RICHIESTA4, RICHIESTA5, RICHIESTA6,
     DATA_CONS, DATAACQ, CONSEGNATOIL, SPECIALISTA, ANNOTAZIONI, PREVENTIVO, TOT_COSTI, TOT_RICAVI, TOT_MARGINE, PERC_MARGINE)
-VALUES (strftime('%Y', 'now'), 2, 'A', date('now', 'start of month') || ' 00:00:00', date('now', 'start of month') || ' 00:00:00',
+VALUES (strftime('%Y', 'now', 'localtime'), 2, 'A', date('now', 'localtime', 'start of month') || ' 00:00:00', date('now', 'localtime', 'start of month') || ' 00:00:00',
     '', 'Neri Anna', 'Via Verdi 3', 'Bologna', '051 111222', '',
     'EF456GH', 'Volkswagen', 'Golf', 'WVWZZZ1KZAW000111', 82000, -1, 4, 'Rumore sospensione', '', '', '', '', '',
-    date('now', 'start of month', '+3 days') || ' 00:00:00', '2018-03-02 00:00:00', NULL, 'Marco', 'Preventivo richiesto', -1, 0, 0, 0, 0);
+    date('now', 'localtime', 'start of month', '+3 days') || ' 00:00:00', '2018-03-02 00:00:00', NULL, 'Marco', 'Preventivo richiesto', -1, 0, 0, 0, 0);

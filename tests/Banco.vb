@@ -14,6 +14,7 @@ Public MustInherit Class Banco
     ''' </summary>
     Protected ReadOnly Messaggi As New List(Of String)
     Private ReadOnly Risposte As New Queue(Of Action(Of Form))
+    Private ReadOnly Avvistati As New HashSet(Of Form)
     Private ReadOnly Gestiti As New HashSet(Of Form)
     Private WithEvents Orologio As Timer
 
@@ -137,7 +138,9 @@ Public MustInherit Class Banco
 
     Private Sub Orologio_Tick(sender As Object, e As EventArgs) Handles Orologio.Tick
         For Each dialogo In Application.OpenForms.Cast(Of Form)().ToList()
-            If dialogo.Modal AndAlso dialogo.Visible AndAlso Gestiti.Add(dialogo) Then
+            ' A dialog is answered from the tick after the one that first sees it, once its modal
+            ' loop runs.
+            If dialogo.Modal AndAlso dialogo.Visible AndAlso Not Avvistati.Add(dialogo) AndAlso Gestiti.Add(dialogo) Then
                 Dim testo = dialogo.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Messaggi.Add(If(testo Is Nothing, dialogo.Text, CStr(testo.GetValue(dialogo))))
                 Dim risposta = If(Risposte.Count = 0, Premi(DialogResult.Cancel), Risposte.Dequeue())
