@@ -52,9 +52,10 @@ Public Class DettaglioTests
     End Function
 
     Private Operatore As String = "01"
+    Private Apri As Action(Of FrmVistaLavorazioni) = Sub(vista) vista.cmdDettagli.PerformClick()
 
     ''' <summary>
-    ''' Opens the detail window of a card from the main window (Dettagli), runs azione on it, then
+    ''' Opens the detail window of a card from the main window (Dettagli, or Apri), runs azione on it, then
     ''' closes it; the other answers are the dialogs azione opens.
     ''' </summary>
     Private Sub Dettaglio(id As Integer, azione As Action(Of frmDettaglioLavorazione), ParamArray risposte As Action(Of Form)())
@@ -66,7 +67,7 @@ Public Class DettaglioTests
                                                                   dettaglio.ToolStripButton1.PerformClick()
                                                               End Sub))
                  Rispondi(risposte)
-                 vista.cmdDettagli.PerformClick()
+                 Apri(vista)
              End Sub)
     End Sub
 
@@ -85,6 +86,7 @@ Public Class DettaglioTests
 
         Righe("update ordinilav set esito = 3, preventivo = -1, garanzia = -1 where praticaid = 1")
         Operatore = "02"
+        Apri = Sub(vista) Solleva(vista.Grid1, "OnDoubleClick", EventArgs.Empty)
         Dettaglio(1, mostra)
         Assert.Equal({"Sospeso", True, True}, letti(3).Skip(7))
         Assert.Equal({False, True, False, False}, letti(5).Skip(1).Take(4))
