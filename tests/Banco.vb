@@ -21,6 +21,8 @@ Public MustInherit Class Banco
     Private Shared ReadOnly Lavori As New Concurrent.BlockingCollection(Of Action)
     Private Shared Filo As Threading.Thread
 
+    ' The program reads its two arguments from the process's command line, which Mono lets the
+    ' test set.
     <Runtime.InteropServices.DllImport("__Internal")>
     Private Shared Function mono_runtime_set_main_args(argc As Integer, argv As String()) As Integer
     End Function
