@@ -121,6 +121,13 @@ Public MustInherit Class Banco
     End Function
 
     ''' <summary>
+    ''' The main window's row of a job card.
+    ''' </summary>
+    Protected Shared Function Riga(vista As FrmVistaLavorazioni, id As Integer) As DataGridViewRow
+        Return vista.Grid1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("Id").Value) = id)
+    End Function
+
+    ''' <summary>
     ''' The next dialogs the program opens get these answers, in order; one with no answer left is
     ''' cancelled. Every dialog's text is kept in Messaggi.
     ''' </summary>

@@ -61,7 +61,7 @@ Public Class DettaglioTests
     Private Sub Dettaglio(id As Integer, azione As Action(Of frmDettaglioLavorazione), ParamArray risposte As Action(Of Form)())
         InUI(Sub()
                  Dim vista = ApriVista(Operatore)
-                 vista.Grid1.CurrentCell = vista.Grid1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("Id").Value) = id).Cells(0)
+                 vista.Grid1.CurrentCell = Riga(vista, id).Cells(0)
                  Rispondi(Compila(Of frmDettaglioLavorazione)(Sub(dettaglio)
                                                                   azione(dettaglio)
                                                                   dettaglio.ToolStripButton1.PerformClick()

@@ -1,23 +1,19 @@
 Public Class TerminaTests
     Inherits Banco
 
-    Private Shared Sub Seleziona(vista As FrmVistaLavorazioni, id As Integer)
-        vista.Grid1.CurrentCell = vista.Grid1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("Id").Value) = id).Cells(0)
-    End Sub
-
     <Fact>
     Sub TerminaConLaPasswordGiusta()
         InUI(Sub()
                  Dim vista = ApriVista()
-                 Seleziona(vista, 1)
+                 vista.Grid1.CurrentCell = Riga(vista, 1).Cells(0)
                  Rispondi(Premi(DialogResult.Yes), Compila(Of frmPassword)(Sub(password)
                                                                                password.txtPassword.Text = myArchivePassword
                                                                                password.cmdOK.PerformClick()
                                                                            End Sub))
                  vista.ToolStripButton3.PerformClick()
                  Application.DoEvents()
-                 Dim riga = vista.Grid1.CurrentRow
-                 Assert.Equal({CObj(1), "Terminato", Drawing.Color.Green, Today}, {riga.Cells("Id").Value, riga.Cells("Stato").Value, riga.Cells("Stato").Style.ForeColor, riga.Cells("DataFineLavoro").Value})
+                 Dim terminata = vista.Grid1.CurrentRow
+                 Assert.Equal({CObj(1), "Terminato", Drawing.Color.Green, Today}, {terminata.Cells("Id").Value, terminata.Cells("Stato").Value, terminata.Cells("Stato").Style.ForeColor, terminata.Cells("DataFineLavoro").Value})
              End Sub)
         Assert.Equal({"Confermi la chiusura della pratica :   (1)", "Password"}, Messaggi)
         Assert.Equal({CObj(1L), Today.ToString("dd/MM/yyyy")}, Righe("select esito, consegnatoil from ordinilav where praticaid = 1")(0))
@@ -29,7 +25,7 @@ Public Class TerminaTests
         Dim accessi As New List(Of Boolean)
         InUI(Sub()
                  Dim vista = ApriVista()
-                 Seleziona(vista, 1)
+                 vista.Grid1.CurrentCell = Riga(vista, 1).Cells(0)
                  Rispondi(Premi(DialogResult.Yes),
                           Compila(Of frmPassword)(Sub(password)
                                                       password.txtPassword.Text = "sbagliata"
@@ -43,7 +39,7 @@ Public Class TerminaTests
                           Compila(Of frmPassword)(Sub(password) password.cmdAnnulla.PerformClick()))
                  vista.ToolStripButton3.PerformClick()
                  vista.ToolStripButton3.PerformClick()
-                 Seleziona(vista, 2)
+                 vista.Grid1.CurrentCell = Riga(vista, 2).Cells(0)
                  vista.ToolStripButton3.PerformClick()
              End Sub)
         Assert.Equal({False, False}, accessi)

@@ -1,10 +1,6 @@
 Public Class VistaTests
     Inherits Banco
 
-    Private Shared Function Riga(vista As FrmVistaLavorazioni, id As Integer) As DataGridViewRow
-        Return vista.Grid1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("Id").Value) = id)
-    End Function
-
     <Fact>
     Sub ListaEFiltri()
         Righe("insert into ordinilav (annreg, numpra, alfanum, data, codconto, nominativo, esito) values (2020, 9, 'A', '2020-03-01 00:00:00', '', 'Rossi Paolo', 1)")
