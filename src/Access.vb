@@ -110,6 +110,8 @@ Module Access
 
 
         adapter = New OleDbDataAdapter(strsql, connessione)
+        ' Only with the key schema does Fill give each text column its MaxLength.
+        adapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
 
         Try
 

@@ -28,7 +28,7 @@ Module Dichiarazioni
     ''' Today's date with the time stripped, taken once when the module loads. It does not advance
     ''' if the program runs past midnight.
     ''' </summary>
-    Public dataSys As Date = Format(Now, "dd/MM/yyyy")
+    Public dataSys As Date = Date.Today
     ''' <summary>
     ''' Reads the same whichever of day or month comes first.
     ''' </summary>

@@ -58,8 +58,6 @@ Partial Public Class FrmVistaLavorazioni
             sqlStr = sqlStr & "  Where " & whereAnno & whereStato & whereTesto
 
 
-            sqlStr += "  order by 2 desc"
-
             ' The inner join drops orders without an account. This branch adds them back, taking
             ' the name from ordinilav.nominativo instead of PIACON.ragsoc.
             sqlStr += " UNION "
@@ -253,10 +251,10 @@ Partial Public Class FrmVistaLavorazioni
 
         ' '9999' sorts first under "Order By Codice desc", so index 0 is the placeholder and index
         ' 1 is the newest year. The placeholder row comes from ordinilav, so an empty table leaves
-        ' the list without an index 1.
+        ' the list empty, with nothing selected.
         AccessCaricaCombo(cmbAnno.ComboBox, DreamConn, tmp1 & " From ordinilav" & " Union " & "Select distinct annreg As Codice, annreg As Descrizione From " & "ordinilav" & " Order By Codice desc", True)
 
-        cmbAnno.ComboBox.SelectedIndex = 1
+        cmbAnno.ComboBox.SelectedIndex = Math.Min(1, cmbAnno.ComboBox.Items.Count - 1)
 
         '''''' Stati
 
@@ -333,7 +331,7 @@ Partial Public Class FrmVistaLavorazioni
 
         EstraiDati()
 
-        Grid1.CurrentCell = Grid1(0, i)
+        If i < Grid1.RowCount Then Grid1.CurrentCell = Grid1(0, i)
 
     End Sub
 
@@ -363,11 +361,11 @@ Partial Public Class FrmVistaLavorazioni
                 EstraiDati()
 
                 ' Keeps the cursor at the same position, or moves it to the last row when the
-                ' deleted order was the last one.
+                ' deleted order was the last one. An emptied list has no row to move to.
                 If i < Grid1.RowCount Then
                     Grid1.CurrentCell = Grid1(0, i)
 
-                Else
+                ElseIf Grid1.RowCount > 0 Then
                     Grid1.CurrentCell = Grid1(0, Grid1.RowCount - 1)
                 End If
             End If
@@ -409,7 +407,7 @@ Partial Public Class FrmVistaLavorazioni
     ''' </summary>
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         txtRicercaClienti.Text = ""
-        cmbAnno.ComboBox.SelectedIndex = 1
+        cmbAnno.ComboBox.SelectedIndex = Math.Min(1, cmbAnno.ComboBox.Items.Count - 1)
         cmbStato.ComboBox.SelectedIndex = 0
         lblNumRecords.Text = ""
     End Sub
@@ -448,10 +446,10 @@ Partial Public Class FrmVistaLavorazioni
                 ' The update runs only when the password form reports access granted. Cancelling
                 ' or a wrong password leaves the order unchanged.
                 If frm.grantAccess Then
-                    Dim myData = CStr(Date.ParseExact(Date.Today, "dd/MM/yyyy", CultureInfo.InvariantCulture))
+                    Dim myData = CStr(Date.Today)
                     LeggiNumerodbAccess("update ordinilav set esito = 1, consegnatoil = '" & myData & "' where praticaid = " & myId.ToString)
                     EstraiDati()
-                    Grid1.CurrentCell = Grid1(0, i)
+                    If i < Grid1.RowCount Then Grid1.CurrentCell = Grid1(0, i)
                 End If
 
             End If

@@ -422,7 +422,7 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@RICHIESTA4", CType(mySchedaLavoro.RichiesteCliente(3), String))
                 cmd.Parameters.AddWithValue("@RICHIESTA5", CType(mySchedaLavoro.RichiesteCliente(4), String))
                 cmd.Parameters.AddWithValue("@RICHIESTA6", CType(mySchedaLavoro.RichiesteCliente(5), String))
-                If IsDate(mySchedaLavoro.DataConsegna) Then
+                If mySchedaLavoro.DataConsegna <> Nothing Then
                     cmd.Parameters.AddWithValue("@DATA_CONS", CType(mySchedaLavoro.DataConsegna, Date))
                 Else
                     cmd.Parameters.AddWithValue("@DATA_CONS", DBNull.Value)
@@ -520,7 +520,7 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@RICHIESTA4", CType(mySchedaLavoro.RichiesteCliente(3), String))
                 cmd.Parameters.AddWithValue("@RICHIESTA5", CType(mySchedaLavoro.RichiesteCliente(4), String))
                 cmd.Parameters.AddWithValue("@RICHIESTA6", CType(mySchedaLavoro.RichiesteCliente(5), String))
-                If IsDate(mySchedaLavoro.DataConsegna) Then
+                If mySchedaLavoro.DataConsegna <> Nothing Then
                     cmd.Parameters.AddWithValue("@DATA_CONS", CType(mySchedaLavoro.DataConsegna, Date))
                 Else
                     cmd.Parameters.AddWithValue("@DATA_CONS", DBNull.Value)
@@ -821,8 +821,8 @@ Module Lavorazioni
                 ' The card number is Alfanum, a dash, and NumPra padded to six digits. For
                 ' example, "A" and 42 give "A-000042".
                 cmd.Parameters.AddWithValue("@SCHEDANUM", CType(mySchedaLavoro.Alfanum + "-" + mySchedaLavoro.NumPra.ToString("D6"), String))
-                ' DataScheda and DataConsegna are cast to Date with no null check here, unlike the
-                ' save methods.
+                ' DataScheda is cast to Date with no null check here. An empty DataConsegna
+                ' (Nothing) is written as NULL, as the save methods do.
                 cmd.Parameters.AddWithValue("@DATASCHEDA", CType(mySchedaLavoro.DataScheda, Date))
                 cmd.Parameters.AddWithValue("@CODCONTO", CType(mySchedaCliente.CodConto, String))
                 cmd.Parameters.AddWithValue("@NOMINATIVO", CType(mySchedaCliente.Nominativo, String))
@@ -831,7 +831,11 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@TELEFONI", CType(mySchedaCliente.Telefono, String))
                 cmd.Parameters.AddWithValue("@RIFERIMENTO", CType(mySchedaCliente.NsRif, String))
                 cmd.Parameters.AddWithValue("@TELEFONORIF", CType(mySchedaCliente.Cellulare, String))
-                cmd.Parameters.AddWithValue("@DATACONS", CType(mySchedaLavoro.DataConsegna, Date))
+                If mySchedaLavoro.DataConsegna <> Nothing Then
+                    cmd.Parameters.AddWithValue("@DATACONS", CType(mySchedaLavoro.DataConsegna, Date))
+                Else
+                    cmd.Parameters.AddWithValue("@DATACONS", DBNull.Value)
+                End If
 
                 cmd.Parameters.AddWithValue("@PRODOTTO", CType(mySchedaLavoro.Prodotto.Prodotto, String))
                 cmd.Parameters.AddWithValue("@MODELLO", CType(mySchedaLavoro.Prodotto.Modello, String))

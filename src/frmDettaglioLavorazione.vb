@@ -320,9 +320,8 @@ Partial Public Class frmDettaglioLavorazione
     Dim myTCosto As Double = sommaTotali(13)
     Dim myMargine As Double = myTotale - myTCosto
     ' The margin percentage is over cost, not revenue: revenue 150 and cost 100 give margin 50 and
-    ' 50,00%. With zero cost, the Double division gives Infinity or NaN rather than an error, and
-    ' the field shows that.
-    Dim myPerc As Double = myMargine / myTCosto
+    ' 50,00%. With zero cost there is no percentage, and 0 is shown and stored.
+    Dim myPerc As Double = If(myTCosto = 0, 0, myMargine / myTCosto)
     txtTotale.Text = myTotale.ToString("C" + MY_MAX_ROUND_PT.ToString)
     txtTotale2.Text = myTotale.ToString("C" + MY_MAX_ROUND_PT.ToString)
     txtTotCosti.Text = myTCosto.ToString("C" + MY_MAX_ROUND_PT.ToString)
@@ -710,13 +709,15 @@ Partial Public Class frmDettaglioLavorazione
         myColIndex = Grid1.CurrentCell.ColumnIndex
 
 
-        ' The grid reuses its editing TextBox across cells. The key filter is attached on the
-        ' numeric columns 4 to 8 and 12 and removed when editing moves elsewhere.
+        ' The grid reuses its editing TextBox across cells. The key filter is attached once on the
+        ' numeric columns 4 to 8 and 12, any earlier one removed first, and removed when editing
+        ' moves elsewhere.
         If myColIndex >= 4 And myColIndex <= 8 Then 'Qta
             Dim box As TextBox = CType(e.Control, TextBox)
 
             myEvtHdlr = True   'Flag sui campi Prezzo che hanno le upper case
 
+            RemoveHandler box.KeyPress, AddressOf TextBox_keyPress
             AddHandler box.KeyPress, AddressOf TextBox_keyPress
 
         ElseIf myColIndex = 12 Then 'Costo
@@ -724,6 +725,7 @@ Partial Public Class frmDettaglioLavorazione
 
             myEvtHdlr = True   'Flag sui campi Prezzo che hanno le upper case
 
+            RemoveHandler box.KeyPress, AddressOf TextBox_keyPress
             AddHandler box.KeyPress, AddressOf TextBox_keyPress
         Else
 
@@ -1147,16 +1149,18 @@ Partial Public Class frmDettaglioLavorazione
   End Sub
 
   Private Sub Grid1_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles Grid1.RowsRemoved
-    ' Totals and the header figures are recomputed after a row is removed.
+    ' Totals and the header figures are recomputed after a row is removed, and the stock movements
+    ' are rewritten on close.
     calcolaTotali()
     aggiornaTotaliSchedaLavorazione(miaScheda)
+    DGVhasChanged = True
   End Sub
 
   Private Sub frmDettaglioLavorazione_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
     'at close, macth all rows in databases
     If DGVhasChanged Then
-      ' Stock movements are rewritten only when a line was recalculated or saved during this
-      ' session.
+      ' Stock movements are rewritten only when a line was recalculated, saved or removed during
+      ' this session.
       If Not salvaMovimentiMag() Then
         MessageBox.Show("Attenzione! alcuni movimenti non sono stati inseriti  o nessun movimento trovato, verificare.", "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
@@ -1193,14 +1197,14 @@ Partial Public Class frmDettaglioLavorazione
       End If
     End If
     If e.RowIndex >= 0 And e.ColumnIndex = 1 And String.IsNullOrEmpty(Grid1.Rows(e.RowIndex).Cells(CodArt.Name).EditedFormattedValue) Then
-      ' Clearing a previously filled code empties description, UM, price and both costs of row
-      ' myRowIndex; the lookup flags are then reset.
+      ' Clearing a previously filled code empties description, UM, price and both costs of the
+      ' edited row; the lookup flags are then reset.
       If myOldCodArtValue <> "" And ifCodArtCercato Then
-        Grid1.Rows(myRowIndex).Cells(2).Value = ""
-        Grid1.Rows(myRowIndex).Cells(3).Value = ""
-        Grid1.Rows(myRowIndex).Cells(5).Value = ""
-        Grid1.Rows(myRowIndex).Cells(12).Value = ""
-        Grid1.Rows(myRowIndex).Cells(13).Value = ""
+        Grid1.Rows(e.RowIndex).Cells(2).Value = ""
+        Grid1.Rows(e.RowIndex).Cells(3).Value = ""
+        Grid1.Rows(e.RowIndex).Cells(5).Value = ""
+        Grid1.Rows(e.RowIndex).Cells(12).Value = ""
+        Grid1.Rows(e.RowIndex).Cells(13).Value = ""
       End If
       If ifCodArtCercato Then
         ifCodArtCercato = False

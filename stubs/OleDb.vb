@@ -75,14 +75,12 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         ''' <summary>
-        ''' The Jet forms this program sends and their SQLite forms; an ORDER BY before UNION is
-        ''' dropped, as the one after it sorts the whole.
+        ''' The Jet forms this program sends and their SQLite forms.
         ''' </summary>
         Private Shared ReadOnly DaJet As String(,) = {
             {"@@Identity", "last_insert_rowid()"},
             {"\bDELETE\s+\*\s+FROM\b", "DELETE FROM"},
-            {"\blen\(", "length("},
-            {"\sorder\s+by\s[^()']*?(?=\sunion\s)", " "}}
+            {"\blen\(", "length("}}
 
         ''' <summary>
         ''' Turns the Jet SQL into SQLite SQL and binds the parameters: each @name outside a quoted
@@ -106,12 +104,12 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>
-        ''' Yes/No is stored as Jet stores it (-1 / 0), a date as sortable text, and NaN, which Jet
-        ''' keeps in a Double and SQLite refuses, as its name.
+        ''' Yes/No is stored as Jet stores it (-1 / 0), and a date as sortable text; a date before
+        ''' the year 100, which Jet cannot hold, is refused as Jet refuses it.
         ''' </summary>
         Private Shared Function ValoreJet(valore As Object) As Object
             If TypeOf valore Is Boolean Then Return If(CBool(valore), -1, 0)
-            If TypeOf valore Is Double AndAlso Double.IsNaN(CDbl(valore)) Then Return "NaN"
+            If TypeOf valore Is Date AndAlso CDate(valore).Year < 100 Then Throw New OverflowException("Jet holds no date before the year 100")
             If TypeOf valore Is Date Then Return CDate(valore).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
             Return valore
         End Function
@@ -125,6 +123,11 @@ Namespace Global.System.Data.OleDb
         Public Sub New(selectCommandText As String, selectConnection As OleDbConnection)
             comando = New OleDbCommand(selectCommandText, selectConnection)
         End Sub
+
+        ''' <summary>
+        ''' With AddWithKey Jet also gives each text column its length; the SQLite schema declares none.
+        ''' </summary>
+        Public Property MissingSchemaAction As MissingSchemaAction
 
         ''' <summary>
         ''' Each column takes the type of its declared type, as Jet gives it; a computed column takes

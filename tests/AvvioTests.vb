@@ -33,4 +33,36 @@ Public Class AvvioTests
         Assert.Contains("Il file /nessuna/cartella/dream.mdb non è raggiungibile", Avvia("Attenzione!", "/nessuna/cartella/dream.mdb 01"))
     End Sub
 
+    ''' <summary>
+    ''' The program's module is read afresh, in a domain of its own, on a machine whose dates put the
+    ''' month first.
+    ''' </summary>
+    <Fact>
+    Sub DataDiSistemaConIMesiPrima()
+        Dim dominio = AppDomain.CreateDomain("en-US", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            dominio.DoCallBack(AddressOf LeggiDataDiSistema)
+            Assert.Equal(CObj(Today), dominio.GetData("dataSys"))
+        Finally
+            AppDomain.Unload(dominio)
+        End Try
+    End Sub
+
+    Private Shared Sub LeggiDataDiSistema()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            AppDomain.CurrentDomain.SetData("dataSys", DataDiSistema())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    ' Mono may run the module's initializer as it compiles the method that reads it, so the read has
+    ' a method of its own.
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function DataDiSistema() As Date
+        Return Dichiarazioni.dataSys
+    End Function
+
 End Class

@@ -118,6 +118,7 @@ Public Class DettaglioTests
 
     <Fact>
     Sub RigaSalvataEliminataDopoConferma()
+        Righe("insert into movmag (codart, rifdoc) values ('FILTRO01', '" & Today.Year & "ZZ00000001')")
         Dim conteggi As New List(Of Integer)
         Dettaglio(1, Sub(d)
                          Elimina(d.Grid1, 0)
@@ -129,6 +130,7 @@ Public Class DettaglioTests
         Assert.Equal({"Confermi eliminazione del record:   1", "Confermi eliminazione del record:   1", "Record Eliminato "}, Messaggi.Where(Function(m) Not m.StartsWith("Modifica")))
         Assert.Equal({CObj(2L), 60.0}, Righe("select id, vnetto from ordinilav_codici where praticaid = 1").Single())
         Assert.Equal({CObj(60.0), 33.0}, Righe("select tot_ricavi, tot_costi from ordinilav where praticaid = 1").Single())
+        Assert.Equal({"MANO01"}, Righe("select codart from movmag").Select(Function(r) CStr(r(0))))
     End Sub
 
     <Fact>
@@ -140,6 +142,11 @@ Public Class DettaglioTests
                          Tasto(d, Keys.F6)
                          letti.Add(Valori(d.Grid1.Rows(0), 1, 2, 3, 5, 12))
                          letti.Add({d.Grid1.CurrentCell.ColumnIndex})
+                         Digita(d.Grid1, 1, 0, Today.ToString("dd/MM/yyyy"))
+                         Digita(d.Grid1, 1, 1, "FILTRO01")
+                         Digita(d.Grid1, 1, 1, "")
+                         letti.Add(Valori(d.Grid1.Rows(0), 1, 2, 3, 5, 12))
+                         letti.Add(Valori(d.Grid1.Rows(1), 2, 3, 5, 12, 13))
                      End Sub,
                      Compila(Of Frmricercaarticoloclienti)(Sub(ricerca)
                                                                letti.Add({ricerca.Grid1.RowCount})
@@ -153,6 +160,8 @@ Public Class DettaglioTests
         Assert.Equal({"FILTRO01", "OLIO5W30"}, letti(1))
         Assert.Equal({CObj("OLIO5W30"), "Olio motore 5W30", "LT", 9.9, 5.1}, letti(2))
         Assert.Equal({CObj(4)}, letti(3))
+        Assert.Equal(letti(2), letti(4))
+        Assert.Equal({"", "", "", "", ""}, letti(5))
     End Sub
 
     <Fact>

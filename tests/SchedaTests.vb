@@ -10,6 +10,7 @@ Public Class SchedaTests
                                                          scheda.txtNominativo.Text = "Gialli Carla"
                                                          scheda.txtTarga.Text = "ZZ999ZZ"
                                                          scheda.txtRichiesta1.Text = "Cambio gomme"
+                                                         scheda.dtpDataConsegna.Checked = False
                                                          scheda.cmdSalva.PerformClick()
                                                      End Sub))
                  vista.CmdNuovo.PerformClick()
@@ -19,7 +20,7 @@ Public Class SchedaTests
                  Assert.Equal({"B", "3", "Gialli Carla", "ZZ999ZZ", "Aperto"}, {riga.Cells("Alfanum").Value, riga.Cells("Numpra").Value.ToString(), riga.Cells("Nominativo").Value, riga.Cells("Targa").Value, riga.Cells("Stato").Value})
              End Sub)
         Assert.Equal({"Nuova Scheda Lavorazione"}, Messaggi)
-        Assert.Equal({CObj(""), "", "Cambio gomme", "", Today.ToString("yyyy-MM-dd 00:00:00")}, Righe("select codconto, telefoni, richiesta1, richiesta6, data from ordinilav where praticaid = 3")(0))
+        Assert.Equal({CObj(""), "", "Cambio gomme", "", Today.ToString("yyyy-MM-dd 00:00:00"), DBNull.Value}, Righe("select codconto, telefoni, richiesta1, richiesta6, data, data_cons from ordinilav where praticaid = 3")(0))
     End Sub
 
     <Fact>
@@ -35,10 +36,20 @@ Public Class SchedaTests
                  vista.Grid1.CurrentCell = vista.Grid1.Rows(1).Cells(0)
                  vista.cmdModifica.PerformClick()
                  Assert.Equal("Panda Cross", vista.Grid1.Rows(1).Cells("Modello").Value)
+
+                 vista.cmbStato.SelectedIndex = 1 + statiEnum.Sospeso
+                 vista.CmdEstrai.PerformClick()
+                 Assert.Equal("1 records", vista.lblNumRecords.Text)
+                 Rispondi(Compila(Of frmLavorazione)(Sub(scheda)
+                                                         scheda.cmbStato.SelectedIndex = statiEnum.Aperto
+                                                         scheda.cmdSalva.PerformClick()
+                                                     End Sub))
+                 vista.cmdModifica.PerformClick()
+                 Assert.Equal("0 records", vista.lblNumRecords.Text)
              End Sub)
-        Assert.Equal({"Modifica Scheda Lavorazione ==> ID [1]"}, Messaggi)
+        Assert.Equal({"Modifica Scheda Lavorazione ==> ID [1]", "Modifica Scheda Lavorazione ==> ID [1]"}, Messaggi)
         Assert.Equal(prima, Righe("select data, data_cons, tot_costi, tot_ricavi, tot_margine, perc_margine, codconto, nominativo from ordinilav where praticaid = 1")(0))
-        Assert.Equal(3L, Valore("select esito from ordinilav where praticaid = 1"))
+        Assert.Equal(0L, Valore("select esito from ordinilav where praticaid = 1"))
         Assert.Equal(2L, Valore("select count(*) from ordinilav_codici where praticaid = 1"))
     End Sub
 

@@ -32,6 +32,7 @@ Public Class StampaTests
 
     <Fact>
     Sub StampaDalDettaglioSenzaContoConIlClienteDellaScheda()
+        Righe("update ordinilav set data_cons = null where praticaid = 2")
         Dim finestre As New List(Of String)
         InUI(Sub()
                  Dim vista = ApriVista()
@@ -46,6 +47,7 @@ Public Class StampaTests
         Assert.Single(finestre)
         Assert.Equal({CObj("A-000002"), "", "Neri Anna", "Via Verdi 3", "Bologna", "051 111222", "Marco", "",
                       "Volkswagen", "Golf", "EF456GH", "WVWZZZ1KZAW000111", 82000L, "Rumore sospensione", ""}, Righe(Colonne, DatabaseStampa).Single())
+        Assert.Equal(DBNull.Value, Valore("select datacons from tabfat01", DatabaseStampa))
     End Sub
 
 End Class

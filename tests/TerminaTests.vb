@@ -3,20 +3,28 @@ Public Class TerminaTests
 
     <Fact>
     Sub TerminaConLaPasswordGiusta()
+        Dim giusta = Compila(Of frmPassword)(Sub(password)
+                                                 password.txtPassword.Text = myArchivePassword
+                                                 password.cmdOK.PerformClick()
+                                             End Sub)
         InUI(Sub()
                  Dim vista = ApriVista()
                  vista.Grid1.CurrentCell = Riga(vista, 1).Cells(0)
-                 Rispondi(Premi(DialogResult.Yes), Compila(Of frmPassword)(Sub(password)
-                                                                               password.txtPassword.Text = myArchivePassword
-                                                                               password.cmdOK.PerformClick()
-                                                                           End Sub))
+                 Rispondi(Premi(DialogResult.Yes), giusta)
                  vista.ToolStripButton3.PerformClick()
                  Application.DoEvents()
                  Dim terminata = vista.Grid1.CurrentRow
                  Assert.Equal({CObj(1), "Terminato", Drawing.Color.Green, Today}, {terminata.Cells("Id").Value, terminata.Cells("Stato").Value, terminata.Cells("Stato").Style.ForeColor, terminata.Cells("DataFineLavoro").Value})
+
+                 vista.cmbStato.SelectedIndex = 1 + statiEnum.InCorso
+                 vista.CmdEstrai.PerformClick()
+                 Rispondi(Premi(DialogResult.Yes), giusta)
+                 vista.ToolStripButton3.PerformClick()
+                 Assert.Equal("0 records", vista.lblNumRecords.Text)
              End Sub)
-        Assert.Equal({"Confermi la chiusura della pratica :   (1)", "Password"}, Messaggi)
+        Assert.Equal({"Confermi la chiusura della pratica :   (1)", "Password", "Confermi la chiusura della pratica :   (2)", "Password"}, Messaggi)
         Assert.Equal({CObj(1L), Today.ToString("dd/MM/yyyy")}, Righe("select esito, consegnatoil from ordinilav where praticaid = 1")(0))
+        Assert.Equal(1L, Valore("select esito from ordinilav where praticaid = 2"))
     End Sub
 
     <Fact>

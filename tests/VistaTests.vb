@@ -59,9 +59,18 @@ Public Class VistaTests
                  Rispondi(Premi(DialogResult.Yes), Premi(DialogResult.OK))
                  vista.cmdElimina.PerformClick()
                  Assert.Equal("1 records", vista.lblNumRecords.Text)
+                 Rispondi(Premi(DialogResult.Yes), Premi(DialogResult.OK))
+                 vista.cmdElimina.PerformClick()
+                 Assert.Equal("0 records", vista.lblNumRecords.Text)
+
+                 vista = ApriVista()
+                 Assert.Equal("0 records", vista.lblNumRecords.Text)
+                 vista.ToolStripButton2.PerformClick()
+                 vista.CmdEstrai.PerformClick()
+                 Assert.Equal("0 records", vista.lblNumRecords.Text)
              End Sub)
-        Assert.Equal({"Confermi eliminazione del record:   2", "Confermi eliminazione del record:   2", "Record Eliminato "}, Messaggi)
-        Assert.Equal(0L, Valore("select count(*) from ordinilav where praticaid = 2"))
+        Assert.Equal({"Confermi eliminazione del record:   2", "Confermi eliminazione del record:   2", "Record Eliminato ", "Confermi eliminazione del record:   1", "Record Eliminato "}, Messaggi)
+        Assert.Equal(0L, Valore("select count(*) from ordinilav"))
     End Sub
 
 End Class
