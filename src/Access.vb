@@ -122,7 +122,7 @@ Module Access
                 myDataType = col.DataType.Name
 
                 Debug.Print(myNomeCampo, myLunghezzaCampo.ToString)
-                MsgBox(myNomeCampo & " lung= " & myLunghezzaCampo.ToString & " " & myDataType.ToString)
+                MsgBox(myNomeCampo & " lung= " & myLunghezzaCampo.ToString & " " & myDataType)
             Next
             AccessLunghezzaCampo = myLunghezzaCampo
 

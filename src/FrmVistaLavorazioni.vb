@@ -89,7 +89,7 @@ Partial Public Class FrmVistaLavorazioni
 
         Catch ex As Exception
             ' Any failure here ends the whole application, not just the refresh.
-            MsgBox("Errore ! " & ex.Message.ToString & " in estrai_dati")
+            MsgBox("Errore ! " & ex.Message & " in estrai_dati")
             End
         End Try
 
@@ -189,7 +189,7 @@ Partial Public Class FrmVistaLavorazioni
             cmbStato.SelectedIndex = 0
 
         Catch ex As Exception
-            MsgBox("Errore! in  " & ex.StackTrace & "  " & ex.Message.ToString)
+            MsgBox("Errore! in  " & ex.StackTrace & "  " & ex.Message)
         End Try
 
     End Sub
@@ -219,11 +219,11 @@ Partial Public Class FrmVistaLavorazioni
 
         If args.Length = 3 Then
 
-            mydatabaseDream = args(1).ToString
+            mydatabaseDream = args(1)
 
             ' A "|" in the operator code becomes a space, so a code with spaces can be passed as
             ' one argument.
-            Opsys = Replace(args(2).ToString, "|", " ")
+            Opsys = Replace(args(2), "|", " ")
         Else
 
             MsgBox("Errore argumenti di avvio: Inserire i parametri come segui:" & Environment.NewLine &
@@ -292,7 +292,7 @@ Partial Public Class FrmVistaLavorazioni
         Try
 
         Catch ex As Exception
-            MsgBox("Errore! listaStampeBtn_Click : " & ex.Message.ToString)
+            MsgBox("Errore! listaStampeBtn_Click : " & ex.Message)
         End Try
 
     End Sub

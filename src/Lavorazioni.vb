@@ -390,40 +390,40 @@ Module Lavorazioni
                 ' later go into the lines' annreg and into ANNDOC in MOVMAG.
                 Dim myAnnoReg As String = String.Format("{0:yyyy}", mySchedaLavoro.DataScheda)
                 cmd.Parameters.AddWithValue("@ANNREG", myAnnoReg)
-                cmd.Parameters.AddWithValue("@NUMPRA", CType(mySchedaLavoro.NumPra, Integer))
-                cmd.Parameters.AddWithValue("@ALFANUM", CType(mySchedaLavoro.Alfanum, String))
+                cmd.Parameters.AddWithValue("@NUMPRA", mySchedaLavoro.NumPra)
+                cmd.Parameters.AddWithValue("@ALFANUM", mySchedaLavoro.Alfanum)
 
                 ' DTAPROT and DATA both take DataScheda, and both become NULL together when it is
                 ' not a date.
                 If IsDate(mySchedaLavoro.DataScheda) Then
-                    cmd.Parameters.AddWithValue("@DTAPROT", CType(mySchedaLavoro.DataScheda, Date))
-                    cmd.Parameters.AddWithValue("@DATA", CType(mySchedaLavoro.DataScheda, Date))
+                    cmd.Parameters.AddWithValue("@DTAPROT", mySchedaLavoro.DataScheda)
+                    cmd.Parameters.AddWithValue("@DATA", mySchedaLavoro.DataScheda)
                 Else
                     cmd.Parameters.AddWithValue("@DTAPROT", DBNull.Value)
                     cmd.Parameters.AddWithValue("@DATA", DBNull.Value)
                 End If
-                cmd.Parameters.AddWithValue("@CODCONTO", CType(mySchedaLavoro.Cliente.CodConto, String))
-                cmd.Parameters.AddWithValue("@NOMINATIVO", CType(mySchedaLavoro.Cliente.Nominativo, String))
-                cmd.Parameters.AddWithValue("@INDIRIZZO", CType(mySchedaLavoro.Cliente.Indirizzo, String))
-                cmd.Parameters.AddWithValue("@CITTA", CType(mySchedaLavoro.Cliente.Citta, String))
-                cmd.Parameters.AddWithValue("@TELEFONI", CType(mySchedaLavoro.Cliente.Telefono, String))
-                cmd.Parameters.AddWithValue("@CELLULARE", CType(mySchedaLavoro.Cliente.Cellulare, String))
-                cmd.Parameters.AddWithValue("@TARGA", CType(mySchedaLavoro.Prodotto.Targa, String))
-                cmd.Parameters.AddWithValue("@PRODOTTO", CType(mySchedaLavoro.Prodotto.Prodotto, String))
-                cmd.Parameters.AddWithValue("@MODELLO", CType(mySchedaLavoro.Prodotto.Modello, String))
-                cmd.Parameters.AddWithValue("@TELAIONUM", CType(mySchedaLavoro.Prodotto.Telaio, String))
-                cmd.Parameters.AddWithValue("@KM", CType(mySchedaLavoro.Prodotto.KM, Integer))
-                cmd.Parameters.AddWithValue("@GARANZIA", CType(mySchedaLavoro.Prodotto.inGaranzia, Boolean))
-                cmd.Parameters.AddWithValue("@ESITO", CType(mySchedaLavoro.Status, Integer))
+                cmd.Parameters.AddWithValue("@CODCONTO", mySchedaLavoro.Cliente.CodConto)
+                cmd.Parameters.AddWithValue("@NOMINATIVO", mySchedaLavoro.Cliente.Nominativo)
+                cmd.Parameters.AddWithValue("@INDIRIZZO", mySchedaLavoro.Cliente.Indirizzo)
+                cmd.Parameters.AddWithValue("@CITTA", mySchedaLavoro.Cliente.Citta)
+                cmd.Parameters.AddWithValue("@TELEFONI", mySchedaLavoro.Cliente.Telefono)
+                cmd.Parameters.AddWithValue("@CELLULARE", mySchedaLavoro.Cliente.Cellulare)
+                cmd.Parameters.AddWithValue("@TARGA", mySchedaLavoro.Prodotto.Targa)
+                cmd.Parameters.AddWithValue("@PRODOTTO", mySchedaLavoro.Prodotto.Prodotto)
+                cmd.Parameters.AddWithValue("@MODELLO", mySchedaLavoro.Prodotto.Modello)
+                cmd.Parameters.AddWithValue("@TELAIONUM", mySchedaLavoro.Prodotto.Telaio)
+                cmd.Parameters.AddWithValue("@KM", mySchedaLavoro.Prodotto.KM)
+                cmd.Parameters.AddWithValue("@GARANZIA", mySchedaLavoro.Prodotto.inGaranzia)
+                cmd.Parameters.AddWithValue("@ESITO", mySchedaLavoro.Status)
 
-                cmd.Parameters.AddWithValue("@RICHIESTA1", CType(mySchedaLavoro.RichiesteCliente(0), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA2", CType(mySchedaLavoro.RichiesteCliente(1), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA3", CType(mySchedaLavoro.RichiesteCliente(2), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA4", CType(mySchedaLavoro.RichiesteCliente(3), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA5", CType(mySchedaLavoro.RichiesteCliente(4), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA6", CType(mySchedaLavoro.RichiesteCliente(5), String))
+                cmd.Parameters.AddWithValue("@RICHIESTA1", mySchedaLavoro.RichiesteCliente(0))
+                cmd.Parameters.AddWithValue("@RICHIESTA2", mySchedaLavoro.RichiesteCliente(1))
+                cmd.Parameters.AddWithValue("@RICHIESTA3", mySchedaLavoro.RichiesteCliente(2))
+                cmd.Parameters.AddWithValue("@RICHIESTA4", mySchedaLavoro.RichiesteCliente(3))
+                cmd.Parameters.AddWithValue("@RICHIESTA5", mySchedaLavoro.RichiesteCliente(4))
+                cmd.Parameters.AddWithValue("@RICHIESTA6", mySchedaLavoro.RichiesteCliente(5))
                 If mySchedaLavoro.DataConsegna <> Nothing Then
-                    cmd.Parameters.AddWithValue("@DATA_CONS", CType(mySchedaLavoro.DataConsegna, Date))
+                    cmd.Parameters.AddWithValue("@DATA_CONS", mySchedaLavoro.DataConsegna)
                 Else
                     cmd.Parameters.AddWithValue("@DATA_CONS", DBNull.Value)
                 End If
@@ -439,13 +439,13 @@ Module Lavorazioni
                     cmd.Parameters.AddWithValue("@CONSEGNATOIL", DBNull.Value)
                 End If
 
-                cmd.Parameters.AddWithValue("@SPECIALISTA", CType(mySchedaLavoro.Cliente.NsRif, String))
-                cmd.Parameters.AddWithValue("@ANNOTAZIONI", CType(mySchedaLavoro.Annotazioni, String))
-                cmd.Parameters.AddWithValue("@PREVENTIVO", CType(mySchedaLavoro.sePreventivo, Boolean))
-                cmd.Parameters.AddWithValue("@TOT_COSTI", CType(mySchedaLavoro.Costi, Double))
-                cmd.Parameters.AddWithValue("@TOT_RICAVI", CType(mySchedaLavoro.Ricavi, Double))
-                cmd.Parameters.AddWithValue("@TOT_Margine", CType(mySchedaLavoro.Margine, Double))
-                cmd.Parameters.AddWithValue("@PERC_MARGINE", CType(mySchedaLavoro.PercMargine, Double))
+                cmd.Parameters.AddWithValue("@SPECIALISTA", mySchedaLavoro.Cliente.NsRif)
+                cmd.Parameters.AddWithValue("@ANNOTAZIONI", mySchedaLavoro.Annotazioni)
+                cmd.Parameters.AddWithValue("@PREVENTIVO", mySchedaLavoro.sePreventivo)
+                cmd.Parameters.AddWithValue("@TOT_COSTI", mySchedaLavoro.Costi)
+                cmd.Parameters.AddWithValue("@TOT_RICAVI", mySchedaLavoro.Ricavi)
+                cmd.Parameters.AddWithValue("@TOT_Margine", mySchedaLavoro.Margine)
+                cmd.Parameters.AddWithValue("@PERC_MARGINE", mySchedaLavoro.PercMargine)
 
 
                 ' @@Identity is read on the same open connection straight after the insert, so it
@@ -464,7 +464,7 @@ Module Lavorazioni
         Catch ex As Exception
             ' Every failure comes back as 0 after the message box. Callers treat 0 as "not saved",
             ' so a real id is always greater than 0.
-            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
             appoId = 0
             Return appoId
         End Try
@@ -492,36 +492,36 @@ Module Lavorazioni
                 cmd.Connection = conn
                 Dim myAnnoReg As String = String.Format("{0:yyyy}", mySchedaLavoro.DataScheda)
                 cmd.Parameters.AddWithValue("@ANNREG", myAnnoReg)
-                cmd.Parameters.AddWithValue("@NUMPRA", CType(mySchedaLavoro.NumPra, Integer))
-                cmd.Parameters.AddWithValue("@ALFANUM", CType(mySchedaLavoro.Alfanum, String))
+                cmd.Parameters.AddWithValue("@NUMPRA", mySchedaLavoro.NumPra)
+                cmd.Parameters.AddWithValue("@ALFANUM", mySchedaLavoro.Alfanum)
                 If IsDate(mySchedaLavoro.DataScheda) Then
-                    cmd.Parameters.AddWithValue("@DTAPROT", CType(mySchedaLavoro.DataScheda, Date))
-                    cmd.Parameters.AddWithValue("@DATA", CType(mySchedaLavoro.DataScheda, Date))
+                    cmd.Parameters.AddWithValue("@DTAPROT", mySchedaLavoro.DataScheda)
+                    cmd.Parameters.AddWithValue("@DATA", mySchedaLavoro.DataScheda)
                 Else
                     cmd.Parameters.AddWithValue("@DTAPROT", DBNull.Value)
                     cmd.Parameters.AddWithValue("@DATA", DBNull.Value)
                 End If
-                cmd.Parameters.AddWithValue("@CODCONTO", CType(mySchedaLavoro.Cliente.CodConto, String))
-                cmd.Parameters.AddWithValue("@NOMINATIVO", CType(mySchedaLavoro.Cliente.Nominativo, String))
-                cmd.Parameters.AddWithValue("@INDIRIZZO", CType(mySchedaLavoro.Cliente.Indirizzo, String))
-                cmd.Parameters.AddWithValue("@CITTA", CType(mySchedaLavoro.Cliente.Citta, String))
-                cmd.Parameters.AddWithValue("@TELEFONI", CType(mySchedaLavoro.Cliente.Telefono, String))
-                cmd.Parameters.AddWithValue("@CELLULARE", CType(mySchedaLavoro.Cliente.Cellulare, String))
-                cmd.Parameters.AddWithValue("@TARGA", CType(mySchedaLavoro.Prodotto.Targa, String))
-                cmd.Parameters.AddWithValue("@PRODOTTO", CType(mySchedaLavoro.Prodotto.Prodotto, String))
-                cmd.Parameters.AddWithValue("@MODELLO", CType(mySchedaLavoro.Prodotto.Modello, String))
-                cmd.Parameters.AddWithValue("@TELAIONUM", CType(mySchedaLavoro.Prodotto.Telaio, String))
-                cmd.Parameters.AddWithValue("@KM", CType(mySchedaLavoro.Prodotto.KM, Integer))
-                cmd.Parameters.AddWithValue("@GARANZIA", CType(mySchedaLavoro.Prodotto.inGaranzia, Boolean))
-                cmd.Parameters.AddWithValue("@ESITO", CType(mySchedaLavoro.Status, Integer))
-                cmd.Parameters.AddWithValue("@RICHIESTA1", CType(mySchedaLavoro.RichiesteCliente(0), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA2", CType(mySchedaLavoro.RichiesteCliente(1), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA3", CType(mySchedaLavoro.RichiesteCliente(2), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA4", CType(mySchedaLavoro.RichiesteCliente(3), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA5", CType(mySchedaLavoro.RichiesteCliente(4), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA6", CType(mySchedaLavoro.RichiesteCliente(5), String))
+                cmd.Parameters.AddWithValue("@CODCONTO", mySchedaLavoro.Cliente.CodConto)
+                cmd.Parameters.AddWithValue("@NOMINATIVO", mySchedaLavoro.Cliente.Nominativo)
+                cmd.Parameters.AddWithValue("@INDIRIZZO", mySchedaLavoro.Cliente.Indirizzo)
+                cmd.Parameters.AddWithValue("@CITTA", mySchedaLavoro.Cliente.Citta)
+                cmd.Parameters.AddWithValue("@TELEFONI", mySchedaLavoro.Cliente.Telefono)
+                cmd.Parameters.AddWithValue("@CELLULARE", mySchedaLavoro.Cliente.Cellulare)
+                cmd.Parameters.AddWithValue("@TARGA", mySchedaLavoro.Prodotto.Targa)
+                cmd.Parameters.AddWithValue("@PRODOTTO", mySchedaLavoro.Prodotto.Prodotto)
+                cmd.Parameters.AddWithValue("@MODELLO", mySchedaLavoro.Prodotto.Modello)
+                cmd.Parameters.AddWithValue("@TELAIONUM", mySchedaLavoro.Prodotto.Telaio)
+                cmd.Parameters.AddWithValue("@KM", mySchedaLavoro.Prodotto.KM)
+                cmd.Parameters.AddWithValue("@GARANZIA", mySchedaLavoro.Prodotto.inGaranzia)
+                cmd.Parameters.AddWithValue("@ESITO", mySchedaLavoro.Status)
+                cmd.Parameters.AddWithValue("@RICHIESTA1", mySchedaLavoro.RichiesteCliente(0))
+                cmd.Parameters.AddWithValue("@RICHIESTA2", mySchedaLavoro.RichiesteCliente(1))
+                cmd.Parameters.AddWithValue("@RICHIESTA3", mySchedaLavoro.RichiesteCliente(2))
+                cmd.Parameters.AddWithValue("@RICHIESTA4", mySchedaLavoro.RichiesteCliente(3))
+                cmd.Parameters.AddWithValue("@RICHIESTA5", mySchedaLavoro.RichiesteCliente(4))
+                cmd.Parameters.AddWithValue("@RICHIESTA6", mySchedaLavoro.RichiesteCliente(5))
                 If mySchedaLavoro.DataConsegna <> Nothing Then
-                    cmd.Parameters.AddWithValue("@DATA_CONS", CType(mySchedaLavoro.DataConsegna, Date))
+                    cmd.Parameters.AddWithValue("@DATA_CONS", mySchedaLavoro.DataConsegna)
                 Else
                     cmd.Parameters.AddWithValue("@DATA_CONS", DBNull.Value)
                 End If
@@ -535,14 +535,14 @@ Module Lavorazioni
                 Else
                     cmd.Parameters.AddWithValue("@CONSEGNATOIL", DBNull.Value)
                 End If
-                cmd.Parameters.AddWithValue("@SPECIALISTA", CType(mySchedaLavoro.Cliente.NsRif, String))
-                cmd.Parameters.AddWithValue("@ANNOTAZIONI", CType(mySchedaLavoro.Annotazioni, String))
-                cmd.Parameters.AddWithValue("@PREVENTIVO", CType(mySchedaLavoro.sePreventivo, Boolean))
-                cmd.Parameters.AddWithValue("@TOT_COSTI", CType(mySchedaLavoro.Costi, Double))
-                cmd.Parameters.AddWithValue("@TOT_RICAVI", CType(mySchedaLavoro.Ricavi, Double))
-                cmd.Parameters.AddWithValue("@TOT_Margine", CType(mySchedaLavoro.Margine, Double))
-                cmd.Parameters.AddWithValue("@PERC_MARGINE", CType(mySchedaLavoro.PercMargine, Double))
-                cmd.Parameters.AddWithValue("@PRATICAID", CType(mySchedaLavoro.Id, Integer))
+                cmd.Parameters.AddWithValue("@SPECIALISTA", mySchedaLavoro.Cliente.NsRif)
+                cmd.Parameters.AddWithValue("@ANNOTAZIONI", mySchedaLavoro.Annotazioni)
+                cmd.Parameters.AddWithValue("@PREVENTIVO", mySchedaLavoro.sePreventivo)
+                cmd.Parameters.AddWithValue("@TOT_COSTI", mySchedaLavoro.Costi)
+                cmd.Parameters.AddWithValue("@TOT_RICAVI", mySchedaLavoro.Ricavi)
+                cmd.Parameters.AddWithValue("@TOT_Margine", mySchedaLavoro.Margine)
+                cmd.Parameters.AddWithValue("@PERC_MARGINE", mySchedaLavoro.PercMargine)
+                cmd.Parameters.AddWithValue("@PRATICAID", mySchedaLavoro.Id)
 
 
                 ' The count of affected rows is ignored. True only means the command ran without
@@ -554,7 +554,7 @@ Module Lavorazioni
             End Using
 
         Catch ex As Exception
-            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
             appoReturn = False
             Return appoReturn
         End Try
@@ -572,18 +572,18 @@ Module Lavorazioni
                 cmd.CommandText &= " TOT_COSTI=@TOT_COSTI, " & " TOT_RICAVI=@TOT_RICAVI, TOT_MARGINE=@TOT_MARGINE, PERC_MARGINE=@PERC_MARGINE "
                 cmd.CommandText &= " WHERE PRATICAID=@PRATICAID"
                 cmd.Connection = conn
-                cmd.Parameters.AddWithValue("@TOT_COSTI", CType(mySchedaLavoro.Costi, Double))
-                cmd.Parameters.AddWithValue("@TOT_RICAVI", CType(mySchedaLavoro.Ricavi, Double))
-                cmd.Parameters.AddWithValue("@TOT_Margine", CType(mySchedaLavoro.Margine, Double))
-                cmd.Parameters.AddWithValue("@PERC_MARGINE", CType(mySchedaLavoro.PercMargine, Double))
-                cmd.Parameters.AddWithValue("@PRATICAID", CType(mySchedaLavoro.Id, Integer))
+                cmd.Parameters.AddWithValue("@TOT_COSTI", mySchedaLavoro.Costi)
+                cmd.Parameters.AddWithValue("@TOT_RICAVI", mySchedaLavoro.Ricavi)
+                cmd.Parameters.AddWithValue("@TOT_Margine", mySchedaLavoro.Margine)
+                cmd.Parameters.AddWithValue("@PERC_MARGINE", mySchedaLavoro.PercMargine)
+                cmd.Parameters.AddWithValue("@PRATICAID", mySchedaLavoro.Id)
                 cmd.ExecuteNonQuery()
                 appoReturn = True
                 Return appoReturn
             End Using
 
         Catch ex As Exception
-            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
             appoReturn = False
             Return appoReturn
         End Try
@@ -606,23 +606,23 @@ Module Lavorazioni
                 cmd.Connection = conn
                 ' IdPratica must be the id returned by ScriviSchedaLavorazione for the parent
                 ' card. Lines are read back by praticaid.
-                cmd.Parameters.AddWithValue("@PRATICAID", CType(mySchedaDettLavoro.IdPratica, Integer))
-                cmd.Parameters.AddWithValue("@ANNREG", CType(mySchedaDettLavoro.annreg, String))
-                cmd.Parameters.AddWithValue("@NUMPRA", CType(mySchedaDettLavoro.NumPra, Integer))
-                cmd.Parameters.AddWithValue("@CODART", CType(mySchedaDettLavoro.CodArt, String))
-                cmd.Parameters.AddWithValue("@DESART", CType(mySchedaDettLavoro.Descrizione, String))
-                cmd.Parameters.AddWithValue("@QTA", CType(mySchedaDettLavoro.Qta, Double))
-                cmd.Parameters.AddWithValue("@VALOREUN", CType(mySchedaDettLavoro.PrezzoUn, Double))
-                cmd.Parameters.AddWithValue("@SC1", CType(mySchedaDettLavoro.SC1, Double))
-                cmd.Parameters.AddWithValue("@SC2", CType(mySchedaDettLavoro.SC2, Double))
-                cmd.Parameters.AddWithValue("@SC3", CType(mySchedaDettLavoro.SC3, Double))
-                cmd.Parameters.AddWithValue("@VNETTO", CType(mySchedaDettLavoro.PrezzoTot, Double))
-                cmd.Parameters.AddWithValue("@UNMIS", CType(mySchedaDettLavoro.UM, String))
-                cmd.Parameters.AddWithValue("@DESAGG", CType(mySchedaDettLavoro.Annotazioni, String))
-                cmd.Parameters.AddWithValue("@COSTO", CType(mySchedaDettLavoro.CostoUnitario, Double))
-                cmd.Parameters.AddWithValue("@COSTOORIG", CType(mySchedaDettLavoro.CostoTotale, Double))
+                cmd.Parameters.AddWithValue("@PRATICAID", mySchedaDettLavoro.IdPratica)
+                cmd.Parameters.AddWithValue("@ANNREG", mySchedaDettLavoro.annreg)
+                cmd.Parameters.AddWithValue("@NUMPRA", mySchedaDettLavoro.NumPra)
+                cmd.Parameters.AddWithValue("@CODART", mySchedaDettLavoro.CodArt)
+                cmd.Parameters.AddWithValue("@DESART", mySchedaDettLavoro.Descrizione)
+                cmd.Parameters.AddWithValue("@QTA", mySchedaDettLavoro.Qta)
+                cmd.Parameters.AddWithValue("@VALOREUN", mySchedaDettLavoro.PrezzoUn)
+                cmd.Parameters.AddWithValue("@SC1", mySchedaDettLavoro.SC1)
+                cmd.Parameters.AddWithValue("@SC2", mySchedaDettLavoro.SC2)
+                cmd.Parameters.AddWithValue("@SC3", mySchedaDettLavoro.SC3)
+                cmd.Parameters.AddWithValue("@VNETTO", mySchedaDettLavoro.PrezzoTot)
+                cmd.Parameters.AddWithValue("@UNMIS", mySchedaDettLavoro.UM)
+                cmd.Parameters.AddWithValue("@DESAGG", mySchedaDettLavoro.Annotazioni)
+                cmd.Parameters.AddWithValue("@COSTO", mySchedaDettLavoro.CostoUnitario)
+                cmd.Parameters.AddWithValue("@COSTOORIG", mySchedaDettLavoro.CostoTotale)
                 If IsDate(mySchedaDettLavoro.DataRiga) Then
-                    cmd.Parameters.AddWithValue("@DATRIG", CType(mySchedaDettLavoro.DataRiga, Date))
+                    cmd.Parameters.AddWithValue("@DATRIG", mySchedaDettLavoro.DataRiga)
                 Else
                     cmd.Parameters.AddWithValue("@DATRIG", DBNull.Value)
                 End If
@@ -640,7 +640,7 @@ Module Lavorazioni
 
             End Using
         Catch ex As Exception
-            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
             appoId = 0
             Return appoId
         End Try
@@ -667,7 +667,7 @@ Module Lavorazioni
 
                 cmd.Connection = conn
                 If IsDate(mySchedaDettLavoro.DataRiga) Then
-                    cmd.Parameters.AddWithValue("@DATREG", CType(mySchedaDettLavoro.DataRiga, Date))
+                    cmd.Parameters.AddWithValue("@DATREG", mySchedaDettLavoro.DataRiga)
                 Else
                     cmd.Parameters.AddWithValue("@DATREG", DBNull.Value)
                 End If
@@ -676,12 +676,12 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@CODMOV", "OFF")
                 cmd.Parameters.AddWithValue("@CODMAG", "01")
 
-                cmd.Parameters.AddWithValue("@CODCF", CType(mySchedaLavoro.Cliente.CodConto, String))
+                cmd.Parameters.AddWithValue("@CODCF", mySchedaLavoro.Cliente.CodConto)
                 ' NUMDOC and DOCRIF both carry the card Id as text. That is the only link from a
                 ' stock movement back to its job card.
-                cmd.Parameters.AddWithValue("@NUMDOC", CType(mySchedaLavoro.Id.ToString, String))
+                cmd.Parameters.AddWithValue("@NUMDOC", mySchedaLavoro.Id.ToString)
                 If IsDate(mySchedaLavoro.DataScheda) Then
-                    cmd.Parameters.AddWithValue("@DATDOC", CType(mySchedaLavoro.DataScheda, Date))
+                    cmd.Parameters.AddWithValue("@DATDOC", mySchedaLavoro.DataScheda)
                 Else
                     cmd.Parameters.AddWithValue("@DATDOC", DBNull.Value)
 
@@ -689,24 +689,24 @@ Module Lavorazioni
 
                 ' The code and description are cut to 18 and 40 characters. For example, a
                 ' 55-character description is stored as its first 40 characters.
-                cmd.Parameters.AddWithValue("@CODART", CType(Left(mySchedaDettLavoro.CodArt, 18), String))
-                cmd.Parameters.AddWithValue("@DESART", CType(Left(mySchedaDettLavoro.Descrizione, 40), String))
-                cmd.Parameters.AddWithValue("@SEGNO", CType("2", String))
+                cmd.Parameters.AddWithValue("@CODART", Left(mySchedaDettLavoro.CodArt, 18))
+                cmd.Parameters.AddWithValue("@DESART", Left(mySchedaDettLavoro.Descrizione, 40))
+                cmd.Parameters.AddWithValue("@SEGNO", "2")
 
-                cmd.Parameters.AddWithValue("@QUANTI", CType(mySchedaDettLavoro.Qta, Double))
+                cmd.Parameters.AddWithValue("@QUANTI", mySchedaDettLavoro.Qta)
 
-                cmd.Parameters.AddWithValue("@COSTOUN", CType(mySchedaDettLavoro.PrezzoUn, Double))
-                cmd.Parameters.AddWithValue("@SCONTO", CType(mySchedaDettLavoro.SC1, Double))
-                cmd.Parameters.AddWithValue("@SCONTO2", CType(mySchedaDettLavoro.SC2, Double))
-                cmd.Parameters.AddWithValue("@SCONTO3", CType(mySchedaDettLavoro.SC3, Double))
-                cmd.Parameters.AddWithValue("@TOTALE", CType(mySchedaDettLavoro.PrezzoTot, Double))
-                cmd.Parameters.AddWithValue("@RIGFAT", CType(0, Integer))
+                cmd.Parameters.AddWithValue("@COSTOUN", mySchedaDettLavoro.PrezzoUn)
+                cmd.Parameters.AddWithValue("@SCONTO", mySchedaDettLavoro.SC1)
+                cmd.Parameters.AddWithValue("@SCONTO2", mySchedaDettLavoro.SC2)
+                cmd.Parameters.AddWithValue("@SCONTO3", mySchedaDettLavoro.SC3)
+                cmd.Parameters.AddWithValue("@TOTALE", mySchedaDettLavoro.PrezzoTot)
+                cmd.Parameters.AddWithValue("@RIGFAT", 0)
                 cmd.Parameters.AddWithValue("@TIPDOC", tipoDOC_MOVMAG)
                 ' ANNDOC comes from the line's annreg, not from the card date, so the line must
                 ' already carry the card year.
-                cmd.Parameters.AddWithValue("@ANNDOC", CType(mySchedaDettLavoro.annreg, String))
-                cmd.Parameters.AddWithValue("@DOCRIF", CType(mySchedaLavoro.Id.ToString, String))
-                cmd.Parameters.AddWithValue("@RIFDOC", CType(mySchedaLavoro.RifDoc, String))
+                cmd.Parameters.AddWithValue("@ANNDOC", mySchedaDettLavoro.annreg)
+                cmd.Parameters.AddWithValue("@DOCRIF", mySchedaLavoro.Id.ToString)
+                cmd.Parameters.AddWithValue("@RIFDOC", mySchedaLavoro.RifDoc)
                 cmd.ExecuteNonQuery()
                 Dim strSql As String = "Select @@Identity"
                 cmd.CommandText = strSql
@@ -718,7 +718,7 @@ Module Lavorazioni
 
             End Using
         Catch ex As Exception
-            MsgBox(String.Format("Errore inserimento Movimenti in MOVMAG : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore inserimento Movimenti in MOVMAG : {0} in {1}", ex.Message, ex.Source))
             appoId = 0
             Return appoId
         End Try
@@ -740,28 +740,28 @@ Module Lavorazioni
                 ' rewritten, including PRATICAID.
                 cmd.CommandText &= " WHERE ID=@ID"
                 cmd.Connection = conn
-                cmd.Parameters.AddWithValue("@PRATICAID", CType(mySchedaDettLavoro.IdPratica, Integer))
-                cmd.Parameters.AddWithValue("@ANNREG", CType(mySchedaDettLavoro.annreg, String))
-                cmd.Parameters.AddWithValue("@NUMPRA", CType(mySchedaDettLavoro.NumPra, Integer))
-                cmd.Parameters.AddWithValue("@CODART", CType(mySchedaDettLavoro.CodArt, String))
-                cmd.Parameters.AddWithValue("@DESART", CType(mySchedaDettLavoro.Descrizione, String))
-                cmd.Parameters.AddWithValue("@QTA", CType(mySchedaDettLavoro.Qta, Double))
-                cmd.Parameters.AddWithValue("@VALOREUN", CType(mySchedaDettLavoro.PrezzoUn, Double))
-                cmd.Parameters.AddWithValue("@SC1", CType(mySchedaDettLavoro.SC1, Double))
-                cmd.Parameters.AddWithValue("@SC2", CType(mySchedaDettLavoro.SC2, Double))
-                cmd.Parameters.AddWithValue("@SC3", CType(mySchedaDettLavoro.SC3, Double))
-                cmd.Parameters.AddWithValue("@VNETTO", CType(mySchedaDettLavoro.PrezzoTot, Double))
-                cmd.Parameters.AddWithValue("@UNMIS", CType(mySchedaDettLavoro.UM, String))
-                cmd.Parameters.AddWithValue("@DESAGG", CType(mySchedaDettLavoro.Annotazioni, String))
-                cmd.Parameters.AddWithValue("@COSTO", CType(mySchedaDettLavoro.CostoUnitario, Double))
-                cmd.Parameters.AddWithValue("@COSTOORIG", CType(mySchedaDettLavoro.CostoTotale, Double))
+                cmd.Parameters.AddWithValue("@PRATICAID", mySchedaDettLavoro.IdPratica)
+                cmd.Parameters.AddWithValue("@ANNREG", mySchedaDettLavoro.annreg)
+                cmd.Parameters.AddWithValue("@NUMPRA", mySchedaDettLavoro.NumPra)
+                cmd.Parameters.AddWithValue("@CODART", mySchedaDettLavoro.CodArt)
+                cmd.Parameters.AddWithValue("@DESART", mySchedaDettLavoro.Descrizione)
+                cmd.Parameters.AddWithValue("@QTA", mySchedaDettLavoro.Qta)
+                cmd.Parameters.AddWithValue("@VALOREUN", mySchedaDettLavoro.PrezzoUn)
+                cmd.Parameters.AddWithValue("@SC1", mySchedaDettLavoro.SC1)
+                cmd.Parameters.AddWithValue("@SC2", mySchedaDettLavoro.SC2)
+                cmd.Parameters.AddWithValue("@SC3", mySchedaDettLavoro.SC3)
+                cmd.Parameters.AddWithValue("@VNETTO", mySchedaDettLavoro.PrezzoTot)
+                cmd.Parameters.AddWithValue("@UNMIS", mySchedaDettLavoro.UM)
+                cmd.Parameters.AddWithValue("@DESAGG", mySchedaDettLavoro.Annotazioni)
+                cmd.Parameters.AddWithValue("@COSTO", mySchedaDettLavoro.CostoUnitario)
+                cmd.Parameters.AddWithValue("@COSTOORIG", mySchedaDettLavoro.CostoTotale)
                 If IsDate(mySchedaDettLavoro.DataRiga) Then
-                    cmd.Parameters.AddWithValue("@DATRIG", CType(mySchedaDettLavoro.DataRiga, Date))
+                    cmd.Parameters.AddWithValue("@DATRIG", mySchedaDettLavoro.DataRiga)
                 Else
                     cmd.Parameters.AddWithValue("@DATRIG", DBNull.Value)
                 End If
 
-                cmd.Parameters.AddWithValue("@ID", CType(mySchedaDettLavoro.Id, Integer))
+                cmd.Parameters.AddWithValue("@ID", mySchedaDettLavoro.Id)
 
                 cmd.ExecuteNonQuery()
                 appoReturn = True
@@ -770,7 +770,7 @@ Module Lavorazioni
             End Using
 
         Catch ex As Exception
-            MsgBox(String.Format("Errore ORDINILAV_CODICI : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore ORDINILAV_CODICI : {0} in {1}", ex.Message, ex.Source))
             appoReturn = False
             Return appoReturn
         End Try
@@ -820,37 +820,37 @@ Module Lavorazioni
                 cmd.Connection = conn
                 ' The card number is Alfanum, a dash, and NumPra padded to six digits. For
                 ' example, "A" and 42 give "A-000042".
-                cmd.Parameters.AddWithValue("@SCHEDANUM", CType(mySchedaLavoro.Alfanum + "-" + mySchedaLavoro.NumPra.ToString("D6"), String))
+                cmd.Parameters.AddWithValue("@SCHEDANUM", mySchedaLavoro.Alfanum + "-" + mySchedaLavoro.NumPra.ToString("D6"))
                 ' DataScheda is cast to Date with no null check here. An empty DataConsegna
                 ' (Nothing) is written as NULL, as the save methods do.
-                cmd.Parameters.AddWithValue("@DATASCHEDA", CType(mySchedaLavoro.DataScheda, Date))
-                cmd.Parameters.AddWithValue("@CODCONTO", CType(mySchedaCliente.CodConto, String))
-                cmd.Parameters.AddWithValue("@NOMINATIVO", CType(mySchedaCliente.Nominativo, String))
-                cmd.Parameters.AddWithValue("@INDIRIZZO", CType(mySchedaCliente.Indirizzo, String))
-                cmd.Parameters.AddWithValue("@CITTA", CType(mySchedaCliente.Citta, String))
-                cmd.Parameters.AddWithValue("@TELEFONI", CType(mySchedaCliente.Telefono, String))
-                cmd.Parameters.AddWithValue("@RIFERIMENTO", CType(mySchedaCliente.NsRif, String))
-                cmd.Parameters.AddWithValue("@TELEFONORIF", CType(mySchedaCliente.Cellulare, String))
+                cmd.Parameters.AddWithValue("@DATASCHEDA", mySchedaLavoro.DataScheda)
+                cmd.Parameters.AddWithValue("@CODCONTO", mySchedaCliente.CodConto)
+                cmd.Parameters.AddWithValue("@NOMINATIVO", mySchedaCliente.Nominativo)
+                cmd.Parameters.AddWithValue("@INDIRIZZO", mySchedaCliente.Indirizzo)
+                cmd.Parameters.AddWithValue("@CITTA", mySchedaCliente.Citta)
+                cmd.Parameters.AddWithValue("@TELEFONI", mySchedaCliente.Telefono)
+                cmd.Parameters.AddWithValue("@RIFERIMENTO", mySchedaCliente.NsRif)
+                cmd.Parameters.AddWithValue("@TELEFONORIF", mySchedaCliente.Cellulare)
                 If mySchedaLavoro.DataConsegna <> Nothing Then
-                    cmd.Parameters.AddWithValue("@DATACONS", CType(mySchedaLavoro.DataConsegna, Date))
+                    cmd.Parameters.AddWithValue("@DATACONS", mySchedaLavoro.DataConsegna)
                 Else
                     cmd.Parameters.AddWithValue("@DATACONS", DBNull.Value)
                 End If
 
-                cmd.Parameters.AddWithValue("@PRODOTTO", CType(mySchedaLavoro.Prodotto.Prodotto, String))
-                cmd.Parameters.AddWithValue("@MODELLO", CType(mySchedaLavoro.Prodotto.Modello, String))
+                cmd.Parameters.AddWithValue("@PRODOTTO", mySchedaLavoro.Prodotto.Prodotto)
+                cmd.Parameters.AddWithValue("@MODELLO", mySchedaLavoro.Prodotto.Modello)
 
-                cmd.Parameters.AddWithValue("@TARGA", CType(mySchedaLavoro.Prodotto.Targa, String))
-                cmd.Parameters.AddWithValue("@TELAIO", CType(mySchedaLavoro.Prodotto.Telaio, String))
-                cmd.Parameters.AddWithValue("@KM", CType(mySchedaLavoro.Prodotto.KM, Integer))
+                cmd.Parameters.AddWithValue("@TARGA", mySchedaLavoro.Prodotto.Targa)
+                cmd.Parameters.AddWithValue("@TELAIO", mySchedaLavoro.Prodotto.Telaio)
+                cmd.Parameters.AddWithValue("@KM", mySchedaLavoro.Prodotto.KM)
 
 
-                cmd.Parameters.AddWithValue("@RICHIESTA1", CType(mySchedaLavoro.RichiesteCliente(0), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA2", CType(mySchedaLavoro.RichiesteCliente(1), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA3", CType(mySchedaLavoro.RichiesteCliente(2), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA4", CType(mySchedaLavoro.RichiesteCliente(3), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA5", CType(mySchedaLavoro.RichiesteCliente(4), String))
-                cmd.Parameters.AddWithValue("@RICHIESTA6", CType(mySchedaLavoro.RichiesteCliente(5), String))
+                cmd.Parameters.AddWithValue("@RICHIESTA1", mySchedaLavoro.RichiesteCliente(0))
+                cmd.Parameters.AddWithValue("@RICHIESTA2", mySchedaLavoro.RichiesteCliente(1))
+                cmd.Parameters.AddWithValue("@RICHIESTA3", mySchedaLavoro.RichiesteCliente(2))
+                cmd.Parameters.AddWithValue("@RICHIESTA4", mySchedaLavoro.RichiesteCliente(3))
+                cmd.Parameters.AddWithValue("@RICHIESTA5", mySchedaLavoro.RichiesteCliente(4))
+                cmd.Parameters.AddWithValue("@RICHIESTA6", mySchedaLavoro.RichiesteCliente(5))
 
                 cmd.ExecuteNonQuery()
                 Dim strSql As String = "Select @@Identity"
@@ -865,7 +865,7 @@ Module Lavorazioni
 
             End Using
         Catch ex As Exception
-            MsgBox(String.Format("Errore TABFAT01 : {0} in {1}", ex.Message.ToString(), ex.Source))
+            MsgBox(String.Format("Errore TABFAT01 : {0} in {1}", ex.Message, ex.Source))
             appoId = 0
             Return appoId
         End Try
