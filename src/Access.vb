@@ -18,13 +18,10 @@ Module Access
     Public Function LeggiTabellaAccess(ByVal nomedb As String, ByVal strsql As String) As DataTable
 
         Dim mydataset As New DataSet
-        Dim myDreamConn As String
         Dim connessione As System.Data.OleDb.OleDbConnection
         Dim adapter As OleDbDataAdapter
 
-        myDreamConn = DreamConn
-
-        connessione = New OleDbConnection(myDreamConn)
+        connessione = New OleDbConnection(DreamConn)
 
         ' Opened outside the Try, so a failure to open reaches the caller instead of the message
         ' box.
@@ -57,14 +54,10 @@ Module Access
     ''' </summary>
     Public Function AccessOccorrenzeElemento(ByVal nomedb As String, ByVal strsql As String) As Long
         Dim mydataset As New DataSet
-        Dim myDreamConn As String
         Dim connessione As System.Data.OleDb.OleDbConnection
         Dim adapter As OleDbDataAdapter
 
-
-        myDreamConn = DreamConn
-
-        connessione = New OleDbConnection(myDreamConn)
+        connessione = New OleDbConnection(DreamConn)
 
         connessione.Open()
 
@@ -94,7 +87,6 @@ Module Access
     ''' </summary>
     Public Function AccessLunghezzaCampo(ByVal nomedb As String, ByVal tabella As String, ByVal campo As String) As Integer
         Dim mydataset As New DataSet
-        Dim myDreamConn As String
         Dim connessione As System.Data.OleDb.OleDbConnection
         Dim adapter As OleDbDataAdapter
 
@@ -102,9 +94,8 @@ Module Access
         Dim myNomeCampo As String
         Dim myLunghezzaCampo As Integer = 0
         Dim myDataType As String
-        myDreamConn = DreamConn
         strsql = "select " & campo & "  from " & tabella
-        connessione = New OleDbConnection(myDreamConn)
+        connessione = New OleDbConnection(DreamConn)
 
         connessione.Open()
 
@@ -220,7 +211,6 @@ Module Access
         If Modo = "" Then
             Modo = "I"
         End If
-        Dim success As Boolean = False
 
         '-----------------------  DATAEX  -------------------------------
         If Modo = "I" Then
@@ -250,16 +240,12 @@ Module Access
             myCommand.Parameters.AddWithValue("@QtaResa", QtaResa)
             myCommand.Parameters.AddWithValue("@Descrizione", Descrizione)
             myCommand.ExecuteNonQuery()
-            success = True
-
-            Return success
+            Return True
         Catch ex As Exception
 
 
             MsgBox(NomeTabella & " " & ex.Message & " Modo = " & Modo)
-            success = False
-
-            Return success
+            Return False
         Finally
 
         End Try

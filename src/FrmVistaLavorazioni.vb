@@ -388,15 +388,9 @@ Partial Public Class FrmVistaLavorazioni
         If MsgBox("Stampare il documento?", MsgBoxStyle.YesNo) = vbYes Then
 
 
-            Dim i = Grid1.CurrentRow.Index
+            Dim miaScheda As SchedaLavorazione = getDatiLavorazione(CInt(Grid1.CurrentRow.Cells("Id").Value))
 
-            Dim finfo As New SchedaLavorazione
-
-            Dim param1 As String = Grid1.CurrentRow.Cells("Id").Value
-
-            finfo = getDatiLavorazione(CInt(param1))
-
-            stampaDocumento(finfo)
+            stampaDocumento(miaScheda)
 
         End If
     End Sub

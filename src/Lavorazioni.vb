@@ -233,11 +233,9 @@ Module Lavorazioni
     ''' </summary>
     Public Function getDatiLavorazione(ByVal myCodicePratica As Integer) As SchedaLavorazione
         Dim mySchedaLav As New SchedaLavorazione
-        ' appoDa ends up as Nothing. Null delivery and end-of-work dates therefore stay empty
-        ' instead of defaulting to the current date.
-        Dim appoDa As Date? = Date.Now
-        Dim appoDefault As String = appoDa.Value.ToString("d")
-        appoDa = Nothing
+        ' appoDa is Nothing, so null delivery and end-of-work dates stay empty instead of
+        ' defaulting to the current date.
+        Dim appoDa As Date? = Nothing
         Dim appoComando As String
         Dim appoTab As DataTable
         ' The Item(n) indexes below depend on the order of this column list. Adding or moving a
@@ -365,7 +363,6 @@ Module Lavorazioni
     ''' Inserts a new card and returns its PRATICAID, or 0 on error.
     ''' </summary>
     Function ScriviSchedaLavorazione(ByVal mySchedaLavoro As SchedaLavorazione) As Integer
-        Dim appoId As Integer = 0
         Try
             ' Each save opens its own connection. The card, its lines and its stock movements are
             ' separate writes, so one can succeed while a later one fails.
@@ -452,28 +449,20 @@ Module Lavorazioni
                 ' returns the id this insert generated. Moving it to another connection or after
                 ' closing would lose that value.
                 cmd.ExecuteNonQuery()
-                Dim strSql As String = "Select @@Identity"
-                cmd.CommandText = strSql
-                Dim appo As Object
-                appo = cmd.ExecuteScalar
-                appoId = CType(appo, Integer)
-
-                Return appoId
+                cmd.CommandText = "Select @@Identity"
+                Return CType(cmd.ExecuteScalar, Integer)
 
             End Using
         Catch ex As Exception
             ' Every failure comes back as 0 after the message box. Callers treat 0 as "not saved",
             ' so a real id is always greater than 0.
             MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
-            appoId = 0
-            Return appoId
+            Return 0
         End Try
 
     End Function
 
     Function aggiornaSchedaLavorazione(ByVal mySchedaLavoro As SchedaLavorazione) As Boolean
-        Dim appoReturn As Boolean = False
-
         Try
             Using conn As New OleDbConnection(Dichiarazioni.DreamConn)
                 conn.Open()
@@ -548,20 +537,16 @@ Module Lavorazioni
                 ' The count of affected rows is ignored. True only means the command ran without
                 ' error, even if no card had this Id.
                 cmd.ExecuteNonQuery()
-                appoReturn = True
-                Return appoReturn
+                Return True
 
             End Using
 
         Catch ex As Exception
             MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
-            appoReturn = False
-            Return appoReturn
+            Return False
         End Try
         End Function
     Function aggiornaTotaliSchedaLavorazione(ByVal mySchedaLavoro As SchedaLavorazione) As Boolean
-        Dim appoReturn As Boolean = False
-
         Try
             Using conn As New OleDbConnection(Dichiarazioni.DreamConn)
                 conn.Open()
@@ -578,19 +563,16 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@PERC_MARGINE", mySchedaLavoro.PercMargine)
                 cmd.Parameters.AddWithValue("@PRATICAID", mySchedaLavoro.Id)
                 cmd.ExecuteNonQuery()
-                appoReturn = True
-                Return appoReturn
+                Return True
             End Using
 
         Catch ex As Exception
             MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
-            appoReturn = False
-            Return appoReturn
+            Return False
         End Try
     End Function
 
     Function ScriviDettaglioLavorazione(ByVal mySchedaDettLavoro As DettaglioLavorazione) As Integer
-        Dim appoId As Integer = 0
         Try
             Using conn As New OleDbConnection(Dichiarazioni.DreamConn)
                 conn.Open()
@@ -628,21 +610,15 @@ Module Lavorazioni
                 End If
 
                 cmd.ExecuteNonQuery()
-                Dim strSql As String = "Select @@Identity"
-                cmd.CommandText = strSql
-                Dim appo As Object
-                appo = cmd.ExecuteScalar
+                cmd.CommandText = "Select @@Identity"
                 ' Returns the new line Id, which AggiornaDettaglioLavorazione later needs to find
                 ' the row.
-                appoId = CType(appo, Integer)
-
-                Return appoId
+                Return CType(cmd.ExecuteScalar, Integer)
 
             End Using
         Catch ex As Exception
             MsgBox(String.Format("Errore ORDINILAV : {0} in {1}", ex.Message, ex.Source))
-            appoId = 0
-            Return appoId
+            Return 0
         End Try
 
     End Function
@@ -651,8 +627,6 @@ Module Lavorazioni
     ''' its Id becomes the document number.
     ''' </summary>
     Function ScriviDettaglioMovMag(ByVal mySchedaLavoro As SchedaLavorazione, ByVal mySchedaDettLavoro As DettaglioLavorazione) As Integer
-        Dim appoId As Integer = 0
-
         Try
             Using conn As New OleDbConnection(Dichiarazioni.DreamConn)
                 conn.Open()
@@ -708,25 +682,17 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@DOCRIF", mySchedaLavoro.Id.ToString)
                 cmd.Parameters.AddWithValue("@RIFDOC", mySchedaLavoro.RifDoc)
                 cmd.ExecuteNonQuery()
-                Dim strSql As String = "Select @@Identity"
-                cmd.CommandText = strSql
-                Dim appo As Object
-                appo = cmd.ExecuteScalar
-                appoId = CType(appo, Integer)
-
-                Return appoId
+                cmd.CommandText = "Select @@Identity"
+                Return CType(cmd.ExecuteScalar, Integer)
 
             End Using
         Catch ex As Exception
             MsgBox(String.Format("Errore inserimento Movimenti in MOVMAG : {0} in {1}", ex.Message, ex.Source))
-            appoId = 0
-            Return appoId
+            Return 0
         End Try
 
         End Function
     Function AggiornaDettaglioLavorazione(ByVal mySchedaDettLavoro As DettaglioLavorazione) As Boolean
-        Dim appoReturn As Boolean = False
-
         Try
             Using conn As New OleDbConnection(Dichiarazioni.DreamConn)
                 conn.Open()
@@ -764,22 +730,19 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@ID", mySchedaDettLavoro.Id)
 
                 cmd.ExecuteNonQuery()
-                appoReturn = True
-                Return appoReturn
+                Return True
 
             End Using
 
         Catch ex As Exception
             MsgBox(String.Format("Errore ORDINILAV_CODICI : {0} in {1}", ex.Message, ex.Source))
-            appoReturn = False
-            Return appoReturn
+            Return False
         End Try
         End Function
     ''' <summary>
     ''' Fills the print table with one row for the card header and the customer requests.
     ''' </summary>
     Function ScriviStampaFAT01(ByVal mySchedaLavoro As SchedaLavorazione) As Integer
-        Dim appoId As Integer = 0
         Try
 
             Dim mySchedaCliente As New SchedaCliente
@@ -853,21 +816,15 @@ Module Lavorazioni
                 cmd.Parameters.AddWithValue("@RICHIESTA6", mySchedaLavoro.RichiesteCliente(5))
 
                 cmd.ExecuteNonQuery()
-                Dim strSql As String = "Select @@Identity"
-                cmd.CommandText = strSql
-                Dim appo As Object
-                appo = cmd.ExecuteScalar
-                appoId = CType(appo, Integer)
-
+                cmd.CommandText = "Select @@Identity"
                 ' Returns the new row id, which is greater than 0. stampaDocumento uses this to
                 ' decide whether to open the report.
-                Return appoId
+                Return CType(cmd.ExecuteScalar, Integer)
 
             End Using
         Catch ex As Exception
             MsgBox(String.Format("Errore TABFAT01 : {0} in {1}", ex.Message, ex.Source))
-            appoId = 0
-            Return appoId
+            Return 0
         End Try
 
     End Function

@@ -345,7 +345,7 @@ Partial Public Class frmDettaglioLavorazione
     ' 5 unit price, 6 to 8 discounts, 9 total, 10 note, 11 Id, 12 unit cost, 13 total cost.
     ' Reordering the designer columns breaks them.
     Dim idxDropDown As Integer = 3
-    Dim comboCell As DataGridViewComboBoxCell = New DataGridViewComboBoxCell()
+    Dim comboCell As DataGridViewComboBoxCell
     Dim sqlString As String = "Select 0 as Codice, '' as Descrizione "
 
     If isUMFilled = False Then
@@ -390,7 +390,6 @@ Partial Public Class frmDettaglioLavorazione
     If e.RowIndex >= 0 And e.ColumnIndex = 1 And Not IsEditingCell() And myGridLoaded = True And mySearchMode = False Then
       ' Gestisco Ricerca Fast Articolo da Codice
       If Not IsNullOrBlank(Grid1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
-        myCurrentArticolo = Nothing
         myCurrentArticolo = getDatiArticolo(Grid1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
         ' Together with CodArtInesistente, this flag makes Grid1_RowValidating refuse the row when
         ' the typed code was not found.
@@ -783,10 +782,8 @@ Partial Public Class frmDettaglioLavorazione
     Function sommaTotali(ByVal idColonna) As Double
         Dim Totale As Double        ' = 0.0
         Dim mystr As String         ' = ""
-        Dim myProv As Integer = 0   ' = 0   'Inserisco un contatore (Provvisiorio)
         Dim mydd As Double = 0      ' = 0.0
 
-        sommaTotali = 0.0
         For r As Integer = 0 To Grid1.RowCount - 1
             mystr = Grid1.Rows(r).Cells.Item(idColonna).Value  ' metto il valore del numero (String )  nella variabile
             ' Empty, non-numeric, zero and negative cells are all skipped, so a negative line
@@ -877,7 +874,6 @@ Partial Public Class frmDettaglioLavorazione
         ' UltimoCosto. Only column 12 and the in-memory record change; nothing is saved here.
         If dr.CostoUnitario = 0 And dr.CodArt <> "" And dr.CodArt <> "." Then
           '  Se Non ha costo - Carica il costo dall'articolo
-          myCurrentArticolo = Nothing
           myCurrentArticolo = getDatiArticolo(dr.CodArt)
           If myCurrentArticolo IsNot Nothing Then
             dr.CostoUnitario = myCurrentArticolo.UltimoCosto
