@@ -292,12 +292,12 @@ Module Access
         accmsgcn.Open()
         Dim comando1 As OleDbCommand = New OleDbCommand(MyQuery, accmsgcn)
 
-        Dim lastID As String = comando1.ExecuteScalar()
+        Dim descrizione As String = comando1.ExecuteScalar()
         accmsgcn.Close()
-        If IsNothing(lastID) Then
+        If IsNothing(descrizione) Then
             Return ""
         Else
-            Return lastID
+            Return descrizione
 
         End If
 

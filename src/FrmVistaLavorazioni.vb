@@ -80,7 +80,7 @@ Partial Public Class FrmVistaLavorazioni
 
             ' Grid columns are bound by DataPropertyName, so the SQL aliases (Id, nominativo,
             ' Esito…) must keep these names.
-            Dim tabella = LeggiTabellaAccess(dreamconn, sqlStr)
+            Dim tabella = LeggiTabellaAccess(DreamConn, sqlStr)
 
             lblNumRecords.Text = tabella.Rows.Count.ToString & " records"
             Grid1.DataSource = tabella
@@ -212,7 +212,7 @@ Partial Public Class FrmVistaLavorazioni
     ''' <summary>
     ''' Expects exactly two arguments after the exe path: the database file and the operator code.
     ''' </summary>
-    Private Sub FrmVistaCommesse_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVistaLavorazioni_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim args() As String = Environment.GetCommandLineArgs()
         Me.KeyPreview = True
@@ -434,7 +434,7 @@ Partial Public Class FrmVistaLavorazioni
 
                 Dim frm As New frmPassword
 
-                frm.secretPassword = MyArchivePassword
+                frm.secretPassword = myArchivePassword
                 frm.ShowDialog()
 
                 ' The update runs only when the password form reports access granted. Cancelling

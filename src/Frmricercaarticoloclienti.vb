@@ -3,7 +3,7 @@ Public Class Frmricercaarticoloclienti
     ''' Placed verbatim after WHERE, so the caller must set a valid condition before the form loads.
     ''' </summary>
     Public sqlCondizione As String = ""
-    Private Sub Formricercaarticoloclienti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Frmricercaarticoloclienti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Lets Enter reach the form's KeyDown while the grid or search box has focus.
         Me.KeyPreview = True
         EstraiDati()
@@ -12,8 +12,8 @@ Public Class Frmricercaarticoloclienti
     Private Sub EstraiDati()
         Dim sql As String
         sql = "Select codart, desart, unmis, prezzo1, UltimoCosto from Articoli where " & sqlCondizione & " Order By Codart"
-        Dim tbbolle As DataTable = LeggiTabellaAccess(mystriconn, sql)
-        Grid1.DataSource = tbbolle
+        Dim tbArticoli As DataTable = LeggiTabellaAccess(mystriconn, sql)
+        Grid1.DataSource = tbArticoli
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click

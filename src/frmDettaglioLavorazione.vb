@@ -50,7 +50,7 @@ Partial Public Class frmDettaglioLavorazione
   ''' <param name="sender"></param>
   ''' <param name="e"></param>
   ''' <remarks></remarks>
-  Private Sub FrmDocumento_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmDettaglioLavorazione_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     ' KeyPreview lets the form's KeyDown see Escape, F6 and F8 before the grid does.
     KeyPreview = True
     ' Cost columns 12 and 13 and the revenue, cost and margin box are shown only when Opsys is
@@ -163,7 +163,7 @@ Partial Public Class frmDettaglioLavorazione
   Private Sub AggiornaPrezzoTotale(ByVal nRowIndex As Integer, ByVal nColIndex As Integer)
     Debug.Assert(nRowIndex >= 0)
     SetEditingCell(True)
-    Dim idx_COsto As Integer
+    Dim idx_CostoTotale As Integer
     Dim mystringa As String
 
     Dim idx_Qta = Grid1.Columns("Qta").Index
@@ -173,7 +173,7 @@ Partial Public Class frmDettaglioLavorazione
     Dim idx_Sconto3 = Grid1.Columns("Sc3").Index
     Dim idx_PrezzoTotale = Grid1.Columns("Prezzotot").Index    '9
 
-    idx_COsto = Grid1.Columns("CostoTotale").Index   '13
+    idx_CostoTotale = Grid1.Columns("CostoTotale").Index   '13
     Dim idx_CostoUnitario As Integer
     idx_CostoUnitario = Grid1.Columns("CostoUnitario").Index   '12
 
@@ -215,14 +215,14 @@ Partial Public Class frmDettaglioLavorazione
       End If
     End If
 
-    Dim myCostoUnitario1 As Double = 0.0
+    Dim myCostoUnitario As Double = 0.0
     If Grid1(idx_CostoUnitario, nRowIndex).Value IsNot Nothing Then
       mystringa = Grid1(idx_CostoUnitario, nRowIndex).Value.ToString().Replace(".", ",")
-      If Double.TryParse(mystringa, NumberStyles.Any, CultureInfo.CurrentCulture, myCostoUnitario1) = False Then
-        myCostoUnitario1 = 0.0
+      If Double.TryParse(mystringa, NumberStyles.Any, CultureInfo.CurrentCulture, myCostoUnitario) = False Then
+        myCostoUnitario = 0.0
       Else
-        myCostoUnitario1 = Math.Round(myCostoUnitario1, MY_MAX_ROUND_PU)
-        Grid1(idx_CostoUnitario, nRowIndex).Value = myCostoUnitario1
+        myCostoUnitario = Math.Round(myCostoUnitario, MY_MAX_ROUND_PU)
+        Grid1(idx_CostoUnitario, nRowIndex).Value = myCostoUnitario
       End If
     End If
 
@@ -237,20 +237,20 @@ Partial Public Class frmDettaglioLavorazione
 
     ' Calcolo il parziale solo con QTA e COSTOUNITARIO
     If myQta > 0.0 Then
-      myCostoTot = myQta * myCostoUnitario1
-      Grid1(idx_COsto, nRowIndex).Value = myCostoTot
+      myCostoTot = myQta * myCostoUnitario
+      Grid1(idx_CostoTotale, nRowIndex).Value = myCostoTot
     End If
 
-    Dim myCostoUnitario As Double = 0.0
+    Dim myCostoTotale As Double = 0.0
     ' Column 13 is read back and rounded to MY_MAX_ROUND_PU decimals, even though it is shown with
     ' MY_MAX_ROUND_PT.
-    If Grid1(idx_COsto, nRowIndex).Value IsNot Nothing Then
-      mystringa = Grid1(idx_COsto, nRowIndex).Value.ToString.Replace(".", ",")
-      If Double.TryParse(mystringa, NumberStyles.Any, CultureInfo.CurrentCulture, myCostoUnitario) = False Then
-        myCostoUnitario = 0.0
+    If Grid1(idx_CostoTotale, nRowIndex).Value IsNot Nothing Then
+      mystringa = Grid1(idx_CostoTotale, nRowIndex).Value.ToString.Replace(".", ",")
+      If Double.TryParse(mystringa, NumberStyles.Any, CultureInfo.CurrentCulture, myCostoTotale) = False Then
+        myCostoTotale = 0.0
       Else
-        myCostoUnitario = Math.Round(myCostoUnitario, MY_MAX_ROUND_PU)
-        Grid1(idx_COsto, nRowIndex).Value = myCostoUnitario
+        myCostoTotale = Math.Round(myCostoTotale, MY_MAX_ROUND_PU)
+        Grid1(idx_CostoTotale, nRowIndex).Value = myCostoTotale
       End If
     End If
 
@@ -505,7 +505,7 @@ Partial Public Class frmDettaglioLavorazione
   ''' <summary>
   ''' Always returns False, so the duplicate check in Grid1_RowValidating never cancels a row.
   ''' </summary>
-  Public Function seCodiceGiaInserito(ByVal itemCode As String, ByVal itemName As String) As Boolean
+  Public Function seCodiceGiaInserito(ByVal itemCode As String, ByVal rowIndex As String) As Boolean
     Return False
   End Function
   ''' <summary>
