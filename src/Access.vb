@@ -1,5 +1,4 @@
 Imports System.Data.OleDb
-Imports System.Drawing.Text
 
 Module Access
 

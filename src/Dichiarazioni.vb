@@ -1,8 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Data.OleDb
-Imports System.Net.Mail
-Imports System.Security.Cryptography.X509Certificates
-
 Module Dichiarazioni
     Public mystriconn As String                             '   è preso da Dream2000 stringar connessione
     Public mydatabaseDream As String                        '  Dream2000.mdb

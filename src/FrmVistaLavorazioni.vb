@@ -1,6 +1,5 @@
-Imports System.Globalization
 Imports System.IO
-Imports Dichiarazioni
+Imports Lavorazioni.Dichiarazioni
 Partial Public Class FrmVistaLavorazioni
 
     Dim rigacorrente As Long
